@@ -27,14 +27,6 @@ Public Class PdaTime
         Public DaylightBias As Integer
     End Structure
 
-    <DllImportAttribute("coredll.dll", EntryPoint:="SetTimeZoneInformation")> _
-    Private Shared Function SetTimeZoneInformation(ByRef lpTZI As TIME_ZONE_INFORMATION) As UInteger
-    End Function
-
-    <DllImportAttribute("coredll.dll", EntryPoint:="SetSystemTime", SetLastError:=True)> _
-    Private Shared Function WinCESetSystemTime(ByRef lpSystemTime As SYSTEMTIME) As Boolean
-    End Function
-
     Private Shared Sub SetDateTime(ByVal GMT As Integer, ByVal SDate As System.DateTime)
         Dim time As New SYSTEMTIME()
         SDate = SDate.AddHours(-GMT)

@@ -56,7 +56,7 @@ Public Class frmLogin
     '			: Program Exit
     '-------------------------------------------------------------------------------------------------------------
     Private Sub btnEnd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEnd.Click
-        My.Forms.frmMain.Close()
+        Me.FindForm.Close()
     End Sub
     Private Sub cboCompany_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboCompany.SelectedIndexChanged
         If cboCompany.SelectedIndex > -1 Then

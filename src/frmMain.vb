@@ -97,7 +97,7 @@ Public Class frmMain
     Private Sub frmMain_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
         ' The reader is released before the application exits.
         BarcodeReader_TermReader()
-        Application.Exit()
+        Application.ExitThread()
     End Sub
 
     Private Sub frmMain_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated

@@ -1,10 +1,8 @@
 Public Module modStart
-    Private Declare Function GetLastError Lib "CoreDll.dll" () As Integer
     ''' <summary>
     ''' The mutex is named after the assembly, so a renamed assembly no longer detects the other
     ''' copy.
     ''' </summary>
-    Private Declare Function CreateMutex Lib "CoreDll.dll" Alias "CreateMutexW" (ByVal lpMutexAttributes As IntPtr, ByVal InitialOwner As Boolean, ByVal MutexName As String) As Integer
     Public Sub Main()
 
         Try

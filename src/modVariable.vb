@@ -71,7 +71,7 @@ Module modVariable
             AppXml.SetAppSetting("SERVER_IP", pUrl, True)
 
             ' The update file is expected in the same folder as the executable.
-            Dim UpdateFile = Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly.GetName.CodeBase) & "\\SmartUpdate.xml"
+            Dim UpdateFile = Path.Combine(Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly.Location), "SmartUpdate.xml")
 
             If File.Exists(UpdateFile) Then
 

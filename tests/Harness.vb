@@ -119,7 +119,7 @@ Public Module Harness
     End Function
 
     ''' <summary>Fills the login screen and presses Login; returns the messages it showed.</summary>
-    Public Function LogIn(ByVal main As frmMain, ByVal company As String, ByVal warehouse As String, ByVal user As String, ByVal password As String) As List(Of String)
+    Public Function SignIn(ByVal main As frmMain, ByVal company As String, ByVal warehouse As String, ByVal user As String, ByVal password As String) As List(Of String)
         Dim screen As frmLogin = LoginScreen(main)
         screen.cboCompany.SelectedValue = company
         If warehouse IsNot Nothing Then
@@ -134,7 +134,7 @@ Public Module Harness
     Public Function MainMenu() As frmMain
         FreshService()
         Dim program As frmMain = StartProgram()
-        LogIn(program, "C100", "W100", "ADMIN", "1234")
+        SignIn(program, "C100", "W100", "ADMIN", "1234")
         Return program
     End Function
 

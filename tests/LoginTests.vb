@@ -34,8 +34,7 @@ Public Class LoginTests
         Using main As frmMain = StartProgram()
             Dim login As frmLogin = LoginScreen(main)
             login.txtUserId.Text = ""
-            login.cboCompany.SelectedValue = "C100"
-            login.cboWarehouse.SelectedIndex = -1
+            login.cboCompany.SelectedValue = "C200"
             Assert.Equal({"Please select warehouse"}, Boxes(Sub() login.btnLogin.PerformClick()))
             Assert.Equal({"Please enter your User ID"}, SignIn(main, "C100", "W100", "", "1234"))
             Assert.Equal({"Please enter your password"}, SignIn(main, "C100", "W100", "ADMIN", ""))

@@ -67,7 +67,7 @@ Public Class IssueTests
             Assert.Single(found)
             Assert.Contains("A001", found(0))
             Assert.Equal({"Can not exceed the quantity in stock.", "Would you like to issue?", "Completed."}, texts)
-            Assert.Equal("[A001|20] PN1002", issue.treeViewList.Nodes(1).Text)
+            Assert.Equal("[A001|000020] PN1002", issue.treeViewList.Nodes(1).Text)
         End Using
     End Sub
 End Class

@@ -55,6 +55,8 @@ Public Class frmMain
     Private Sub mnuSubCarton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuSubCarton.Click
         Dim ctlCarton As New frmCarton
         ctlCarton.ShowDialog()
+        ' The dialog took the scans; Mono raises no new Activated here when it closes.
+        modVariable.ActiveForm = Me.Name
     End Sub
 
     Private Sub mnuSubEmpt_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuSubEmpt.Click

@@ -25,6 +25,7 @@ Partial Class frmMainMenu
         Me.btnLocationMove = New System.Windows.Forms.Button
         Me.btnInventory = New System.Windows.Forms.Button
         Me.btnDefact = New System.Windows.Forms.Button
+        Me.btnPartChange = New System.Windows.Forms.Button
         Me.PictureBox1 = New System.Windows.Forms.PictureBox
         Me.SuspendLayout()
         '
@@ -88,6 +89,18 @@ Partial Class frmMainMenu
         Me.btnDefact.TabStop = False
         Me.btnDefact.Text = "Defect Hold"
         '
+        'btnPartChange
+        '
+        Me.btnPartChange.BackColor = System.Drawing.Color.SteelBlue
+        Me.btnPartChange.Font = New System.Drawing.Font("Tahoma", 12.0!, System.Drawing.FontStyle.Bold)
+        Me.btnPartChange.ForeColor = System.Drawing.Color.White
+        Me.btnPartChange.Location = New System.Drawing.Point(32, 259)
+        Me.btnPartChange.Name = "btnPartChange"
+        Me.btnPartChange.Size = New System.Drawing.Size(180, 32)
+        Me.btnPartChange.TabIndex = 48
+        Me.btnPartChange.TabStop = False
+        Me.btnPartChange.Text = "PartNo.Change"
+        '
         'PictureBox1
         '
         Me.PictureBox1.Dock = System.Windows.Forms.DockStyle.Fill
@@ -102,6 +115,7 @@ Partial Class frmMainMenu
         Me.AutoScaleDimensions = New System.Drawing.SizeF(96.0!, 96.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Dpi
         Me.AutoScroll = True
+        Me.Controls.Add(Me.btnPartChange)
         Me.Controls.Add(Me.btnInventory)
         Me.Controls.Add(Me.btnDefact)
         Me.Controls.Add(Me.btnLocationMove)
@@ -118,6 +132,7 @@ Partial Class frmMainMenu
     Friend WithEvents btnLocationMove As System.Windows.Forms.Button
     Friend WithEvents btnInventory As System.Windows.Forms.Button
     Friend WithEvents btnDefact As System.Windows.Forms.Button
+    Friend WithEvents btnPartChange As System.Windows.Forms.Button
     Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
 
 End Class

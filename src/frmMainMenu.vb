@@ -25,7 +25,7 @@ Public Class frmMainMenu
         clsControlManager.SetChildChangeControls(Parent, New frmP03010, "Location Move")
     End Sub
 
-    Private Sub btnPartChange_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnPartChange_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPartChange.Click
         clsControlManager.SetChildChangeControls(Parent, New frmP04010, "PartNo.Change")
     End Sub
 

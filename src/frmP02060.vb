@@ -40,6 +40,8 @@ Public Class frmP02060
         Dim frm As New GALSAVIA.frmSearch
 
         frm.ShowDialog()
+        ' The dialog took the scans; Mono raises no new Activated here when it closes.
+        modVariable.ActiveForm = Me.FindForm.Name
         ' Only an "OK" result from the dialog posts anything. Any other result leaves the screen
         ' unchanged.
         If frm.mResult = "OK" Then

@@ -49,7 +49,13 @@ Public Module Procedures
         {"SP_P02040 S1", AddressOf IssueList}, {"SP_P02040 I1", AddressOf Issue},
         {"SP_P02050 S1", AddressOf IssueList}, {"SP_P02050 I1", AddressOf Issue},
         {"SP_P02060 I1", AddressOf WarehouseIssue}, {"SP_P02060 S1", AddressOf WarehouseIssueCarton},
-        {"SP_P07020 S1", AddressOf PartStock}
+        {"SP_P07020 S1", AddressOf PartStock},
+        {"SP_P03010 S1", AddressOf LocationStock}, {"SP_P03010 I1", AddressOf Move},
+        {"SP_P04010 S1", AddressOf LocationStock}, {"SP_P04010 I1", AddressOf PartChange}, {"SP_P04010 D1", AddressOf PartDelete},
+        {"SP_P05010 S1", AddressOf LocationStock}, {"SP_P05010 I1", AddressOf Hold}, {"SP_P05010 D1", AddressOf Hold},
+        {"SP_P06010 S1", AddressOf CountList}, {"SP_P06010 I1", AddressOf Count}, {"SP_P06010 D1", AddressOf CountDelete}, {"SP_P06010 D2", AddressOf CountReset},
+        {"SP_P07010 S1", AddressOf CartonParts}, {"SP_P07010 I1", AddressOf Disassemble},
+        {"SP_P07030 S1", AddressOf EmptyLocations}
     }
 
     Public Function RunQuery(ByVal sql As String) As ResultStruct

@@ -68,6 +68,8 @@ Public Class IssueTests
             Assert.Contains("A001", found(0))
             Assert.Equal({"Can not exceed the quantity in stock.", "Would you like to issue?", "Completed."}, texts)
             Assert.Equal("[A001|000020] PN1002", issue.treeViewList.Nodes(1).Text)
+            Assert.Empty(Scan("PN100200000005"))
+            Assert.Equal("[A001|000005] PN1002", issue.treeViewList.Nodes(2).Text)
         End Using
     End Sub
 End Class

@@ -213,24 +213,34 @@ Public Module Procedures
         Else
             candidates = Query("SELECT rowid, MPART_NO, MGGBN, QTY FROM stock WHERE COMP_CD = @p0 AND WHOUSE_CD = @p1 AND LOCATION = @p2 AND MPART_NO = @p3 AND BAR_GBN <> 'C' AND DEF_YN = 'N' ORDER BY OCCUR_DT", comp, wh, location, part)
         End If
+        For Each share As KeyValuePair(Of DataRow, Integer) In Shares(candidates, wanted, part, location)
+            Execute("UPDATE stock SET QTY = QTY - @p1 WHERE rowid = @p0", share.Key("rowid"), share.Value)
+            taken.Rows.Add("", share.Key("MPART_NO"), share.Key("MGGBN"), share.Value)
+        Next
+        Execute("DELETE FROM stock WHERE QTY <= 0")
+        Return taken
+    End Function
+
+    ''' <summary>
+    ''' How much of each row (in their order) makes up the wanted quantity of a part; refused when
+    ''' the rows hold less.
+    ''' </summary>
+    Friend Function Shares(ByVal rows As DataTable, ByVal wanted As Integer, ByVal part As String, ByVal location As String) As List(Of KeyValuePair(Of DataRow, Integer))
         Dim have As Integer = 0
-        For Each row As DataRow In candidates.Rows
+        For Each row As DataRow In rows.Rows
             have += CInt(row("QTY"))
         Next
         If have < wanted Then
             Throw New Refusal("E1010", "Not enough stock of " & part & " at " & location & ": " & have & " free, " & wanted & " wanted.")
         End If
-        For Each row As DataRow In candidates.Rows
-            Dim share As Integer = Math.Min(wanted, CInt(row("QTY")))
-            If share = 0 Then
-                Exit For
+        Dim result As New List(Of KeyValuePair(Of DataRow, Integer))
+        For Each row As DataRow In rows.Rows
+            If wanted > 0 Then
+                result.Add(New KeyValuePair(Of DataRow, Integer)(row, Math.Min(wanted, CInt(row("QTY")))))
+                wanted -= result(result.Count - 1).Value
             End If
-            Execute("UPDATE stock SET QTY = QTY - @p1 WHERE rowid = @p0", row("rowid"), share)
-            taken.Rows.Add("", row("MPART_NO"), row("MGGBN"), share)
-            wanted -= share
         Next
-        Execute("DELETE FROM stock WHERE QTY <= 0")
-        Return taken
+        Return result
     End Function
 
     ''' <summary>

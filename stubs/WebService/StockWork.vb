@@ -1,6 +1,7 @@
 ' Work on stock where it lies: location moves (SP_P03010), part changes (SP_P04010), defect holds
 ' (SP_P05010), inventory counts (SP_P06010), carton disassembly (SP_P07010) and empty locations
 ' (SP_P07030).
+Imports System.Collections.Generic
 Imports System.Data
 
 Public Module StockWork
@@ -91,26 +92,14 @@ Public Module StockWork
         End If
         Dim wanted As Integer = Quantity(r.Slot(7))
         Dim free As DataTable = Query("SELECT rowid, QTY, OCCUR_DT FROM stock WHERE COMP_CD = @p0 AND WHOUSE_CD = @p1 AND LOCATION = @p2 AND MPART_NO = @p3 AND CARTONBOX = '' AND DEF_YN = @p4 ORDER BY OCCUR_DT", r.Slot(1), r.Slot(2), location, part, other)
-        Dim have As Integer = 0
-        For Each row As DataRow In free.Rows
-            have += CInt(row("QTY"))
-        Next
-        If have < wanted Then
-            Throw New Refusal("E1010", "Only " & have & " of " & part & " at " & location & " can be changed, " & wanted & " wanted.")
-        End If
-        For Each row As DataRow In free.Rows
-            Dim share As Integer = Math.Min(wanted, CInt(row("QTY")))
-            If share = 0 Then
-                Exit For
-            End If
-            If share < CInt(row("QTY")) Then
-                Execute("UPDATE stock SET QTY = QTY - @p1 WHERE rowid = @p0", row("rowid"), share)
+        For Each share As KeyValuePair(Of DataRow, Integer) In Shares(free, wanted, part, location)
+            If share.Value < CInt(share.Key("QTY")) Then
+                Execute("UPDATE stock SET QTY = QTY - @p1 WHERE rowid = @p0", share.Key("rowid"), share.Value)
                 Execute("INSERT INTO stock SELECT COMP_CD, WHOUSE_CD, LOCATION, CARTONBOX, MPART_NO, MGGBN, BAR_GBN, @p1, @p2, @p3 FROM stock WHERE rowid = @p0",
-                        row("rowid"), share, row("OCCUR_DT").ToString().Substring(0, 8) & NewOccurDt().Substring(8), holding)
+                        share.Key("rowid"), share.Value, share.Key("OCCUR_DT").ToString().Substring(0, 8) & NewOccurDt().Substring(8), holding)
             Else
-                Execute("UPDATE stock SET DEF_YN = @p1 WHERE rowid = @p0", row("rowid"), holding)
+                Execute("UPDATE stock SET DEF_YN = @p1 WHERE rowid = @p0", share.Key("rowid"), holding)
             End If
-            wanted -= share
         Next
         Return Done()
     End Function

@@ -82,6 +82,28 @@ Public Class ReceiptTests
     End Sub
 
     <Fact>
+    Public Sub ReceiptCannotBeUndoneOnceItsStockMoved()
+        Using main As frmMain = MainMenu()
+            OpenReceipt(main, Sub(menu) menu.btnExternal.PerformClick())
+            Scan("%EI0001")
+            Scan("B002")
+            Assert.Empty(Scan("PN100300000005"))
+            main.mnuItem2.PerformClick()
+            Screen(Of frmMainMenu)(main).btnLocationMove.PerformClick()
+            Dim move As frmP03010 = Screen(Of frmP03010)(main)
+            Scan("B002")
+            move.treeViewList.SelectedNode = move.treeViewList.Nodes(0)
+            move.cboMoveLoc.SelectedValue = "B001"
+            Assert.Equal("Completed.", Boxes(Sub() move.btnMove.PerformClick()).Last())
+            main.mnuItem2.PerformClick()
+            Dim receipt As frmP01020 = CType(OpenReceipt(main, Sub(menu) menu.btnExternal.PerformClick()), frmP01020)
+            Scan("%EI0001")
+            receipt.treeViewList.SelectedNode = receipt.treeViewList.Nodes(0).Nodes(0)
+            Assert.Equal("The received stock was moved, issued or held since; it can't be undone.", Boxes(Sub() receipt.btnDelete.PerformClick()).Last())
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub WarehouseReceiptTakesWhatAnotherWarehouseSent()
         Using main As frmMain = MainMenu()
             Screen(Of frmMainMenu)(main).btnIssue.PerformClick()

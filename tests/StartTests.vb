@@ -61,6 +61,7 @@ Public Class StartTests
                 Assert.Equal({"Please enter server IP!"}, empty)
                 Assert.StartsWith("Save Success", saved(0))
                 Assert.Equal("127.0.0.1:9001", New clsConfigXml().GetAppSetting("SERVER_IP"))
+                Assert.Equal("", New clsConfigXml().GetAppSetting("NO_SUCH_KEY"))
                 Assert.Contains("http://127.0.0.1:9001/AutoUpgrader_PDA", File.ReadAllText(Path.Combine(ExeDir, "SmartUpdate.xml")))
             Finally
                 AppXml.SetAppSetting("SERVER_IP", ServerIP, True)

@@ -115,6 +115,11 @@ Public Class StockWorkTests
 
             Assert.Equal({"Would you like to reset?", "Completed."}, Boxes(Sub() count.btnReset.PerformClick()))
             Assert.Equal({"[N] [N|000100] PN1001", "[N] [N|000050] PN1002"}, Texts(count.treeViewList))
+
+            Scan("A003")
+            Assert.Empty(Scan("3021560020100607-008019"))
+            Assert.Equal("[Y] 3021560020100607-008019", count.treeViewList.Nodes(0).Text)
+            Assert.Equal({"This item is already counted at A003."}, Scan("3021560020100607-008019"))
         End Using
     End Sub
 

@@ -99,6 +99,7 @@ Public Class frmMain
     Private Sub frmMain_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
         ' The reader is released before the application exits.
         BarcodeReader_TermReader()
+        ' ExitThread, as Application.Exit raises this Closing again without end under Mono.
         Application.ExitThread()
     End Sub
 

@@ -1,4 +1,4 @@
-' Issues: invoice issues (SP_P02020-SP_P02050), warehouse issues to another warehouse
+' Web service stand-in, issues: invoice issues (SP_P02020-SP_P02050), warehouse issues to another warehouse
 ' (SP_P02060) and the stock search they use (SP_P07020). Each issue takes stock out.
 Imports System.Data
 

@@ -1,4 +1,4 @@
-' Receipts: CKD cartons (SP_P01010), invoice receipts (SP_P01020-SP_P01050) and warehouse
+' Web service stand-in, receipts: CKD cartons (SP_P01010), invoice receipts (SP_P01020-SP_P01050) and warehouse
 ' receipts of what another warehouse sent (SP_P01060). Each receipt adds stock at its location.
 Imports System.Data
 

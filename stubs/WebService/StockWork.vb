@@ -1,4 +1,4 @@
-' Work on stock where it lies: location moves (SP_P03010), part changes (SP_P04010), defect holds
+' Web service stand-in, work on stock where it lies: location moves (SP_P03010), part changes (SP_P04010), defect holds
 ' (SP_P05010), inventory counts (SP_P06010), carton disassembly (SP_P07010) and empty locations
 ' (SP_P07030).
 Imports System.Collections.Generic
@@ -126,22 +126,17 @@ Public Module StockWork
         CheckLocation(r, location)
         Dim uncounted As String = " AND NOT EXISTS (SELECT 1 FROM count c WHERE c.COMP_CD = s.COMP_CD AND c.WHOUSE_CD = s.WHOUSE_CD AND c.LOCATION = s.LOCATION" &
             " AND c.ACTDATE = @p3 AND c.OCCUR_DT = s.OCCUR_DT AND c.MPART_NO = s.MPART_NO)"
-        Dim book As DataTable
-        Dim all As DataTable
         Dim counted As String = Nothing
-        If carton <> "" Then
-            all = Query("SELECT * FROM stock s WHERE COMP_CD = @p0 AND WHOUSE_CD = @p1 AND LOCATION = @p2 AND CARTONBOX = @p4", r.Slot(1), r.Slot(2), location, actDate, carton)
-            book = Query("SELECT * FROM stock s WHERE COMP_CD = @p0 AND WHOUSE_CD = @p1 AND LOCATION = @p2 AND CARTONBOX = @p4" & uncounted, r.Slot(1), r.Slot(2), location, actDate, carton)
-        ElseIf occurDt <> "" Then
-            all = Query("SELECT * FROM stock s WHERE COMP_CD = @p0 AND WHOUSE_CD = @p1 AND LOCATION = @p2 AND OCCUR_DT = @p4 AND MPART_NO = @p5", r.Slot(1), r.Slot(2), location, actDate, occurDt, part)
-            book = Query("SELECT * FROM stock s WHERE COMP_CD = @p0 AND WHOUSE_CD = @p1 AND LOCATION = @p2 AND OCCUR_DT = @p4 AND MPART_NO = @p5" & uncounted, r.Slot(1), r.Slot(2), location, actDate, occurDt, part)
+        Dim where As String = " AND CARTONBOX = @p4"
+        Dim key As String = carton
+        If carton = "" Then
             counted = Quantity(r.Slot(9)).ToString()
-        Else
-            counted = Quantity(r.Slot(9)).ToString()
-            all = Query("SELECT * FROM stock s WHERE COMP_CD = @p0 AND WHOUSE_CD = @p1 AND LOCATION = @p2 AND MPART_NO = @p4 AND CARTONBOX = ''", r.Slot(1), r.Slot(2), location, actDate, part)
-            book = Query("SELECT * FROM stock s WHERE COMP_CD = @p0 AND WHOUSE_CD = @p1 AND LOCATION = @p2 AND MPART_NO = @p4 AND CARTONBOX = ''" & uncounted & " ORDER BY OCCUR_DT LIMIT 1", r.Slot(1), r.Slot(2), location, actDate, part)
+            where = If(occurDt <> "", " AND OCCUR_DT = @p4 AND MPART_NO = @p5", " AND MPART_NO = @p5 AND CARTONBOX = ''")
+            key = occurDt
         End If
-        If book.Rows.Count = 0 AndAlso (all.Rows.Count > 0 AndAlso carton & occurDt <> "") Then
+        Dim stock As String = "SELECT * FROM stock s WHERE COMP_CD = @p0 AND WHOUSE_CD = @p1 AND LOCATION = @p2" & where
+        Dim book As DataTable = Query(stock & uncounted & " ORDER BY OCCUR_DT" & If(key = "", " LIMIT 1", ""), r.Slot(1), r.Slot(2), location, actDate, key, part)
+        If book.Rows.Count = 0 AndAlso key <> "" AndAlso Query(stock, r.Slot(1), r.Slot(2), location, actDate, key, part).Rows.Count > 0 Then
             Throw New Refusal("E1024", "This item is already counted at " & location & ".")
         End If
         If book.Rows.Count = 0 Then

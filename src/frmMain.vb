@@ -39,6 +39,7 @@ Public Class frmMain
             Case "SETTING"
                 ctlSetting = New frmSetting
                 ctlSetting.ShowDialog()
+                ctlSetting.Dispose()
 
         End Select
 
@@ -55,6 +56,7 @@ Public Class frmMain
     Private Sub mnuSubCarton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuSubCarton.Click
         Dim ctlCarton As New frmCarton
         ctlCarton.ShowDialog()
+        ctlCarton.Dispose()
         ' The dialog took the scans; Mono raises no new Activated here when it closes.
         modVariable.ActiveForm = Me.Name
     End Sub
@@ -62,6 +64,7 @@ Public Class frmMain
     Private Sub mnuSubEmpt_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuSubEmpt.Click
         Dim ctlAsset As New frmEmptyLoc
         ctlAsset.ShowDialog()
+        ctlAsset.Dispose()
     End Sub
 
 #Region "Barcode Reader"

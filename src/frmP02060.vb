@@ -51,6 +51,7 @@ Public Class frmP02060
                 clsMessageBox.InfoMsg("Completed.")
             End If
         End If
+        frm.Dispose()
     End Sub
 #End Region
 

@@ -19,11 +19,11 @@ Public Class PdaTime
         Public Bias As Integer
         <MarshalAs(UnmanagedType.ByValTStr, SizeConst:=32)> _
         Public StandardName As String
-        Public StandardDate As System.DateTime
+        Public StandardDate As SYSTEMTIME
         Public StandardBias As Integer
         <MarshalAs(UnmanagedType.ByValTStr, SizeConst:=32)> _
         Public DaylightName As String
-        Public DaylightDate As System.DateTime
+        Public DaylightDate As SYSTEMTIME
         Public DaylightBias As Integer
     End Structure
 

@@ -19,7 +19,8 @@ Public Class clsControlManager
 
             If ParentControl.Controls.Count > 0 Then
                 Dim con As Control
-                For Each con In ParentControl.Controls
+                ' A copy is walked, as removing from the collection itself skips every other child.
+                For Each con In New ArrayList(ParentControl.Controls)
                     ParentControl.Controls.Remove(con)
                     con.Dispose()
                 Next

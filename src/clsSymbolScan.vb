@@ -60,6 +60,8 @@ Public Class clsSymbolScan
     Public Sub StartRead()
         Try
             If Not (MyReader Is Nothing And MyReaderData Is Nothing) Then
+                ' Detached first, as the notify handler calls this again after each label.
+                RemoveHandler MyReader.ReadNotify, MyEventHandler
                 AddHandler MyReader.ReadNotify, MyEventHandler
                 MyReader.Actions.Read(MyReaderData)
             End If

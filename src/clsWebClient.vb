@@ -65,6 +65,8 @@ Public Class clsWebClient
                 Return R_Rs
             End If
         Catch ex As Exception
+            R_Rs.Code = "99"
+            R_Rs.Msg = ex.Message
             Return R_Rs
         Finally
             CloseWebService()
@@ -84,6 +86,8 @@ Public Class clsWebClient
                 Return R_Rs
             End If
         Catch ex As Exception
+            R_Rs.Code = "99"
+            R_Rs.Msg = ex.Message
             Return R_Rs
         Finally
             CloseWebService()
@@ -102,6 +106,8 @@ Public Class clsWebClient
                 Return R_Rs
             End If
         Catch ex As Exception
+            R_Rs.Code = "99"
+            R_Rs.Msg = ex.Message
             Return R_Rs
         Finally
             CloseWebService()
@@ -120,6 +126,8 @@ Public Class clsWebClient
                 Return R_Rs
             End If
         Catch ex As Exception
+            R_Rs.Code = "99"
+            R_Rs.Msg = ex.Message
             Return R_Rs
         Finally
             CloseWebService()

@@ -224,7 +224,7 @@ Public Class frmP01010
                 child2 = New TreeNode(childText)
                 child2.Tag = treeStruct2
 
-                parent.Nodes.Add(childText)
+                parent.Nodes.Add(child2)
                 ' Val reads only a leading number, so a non-numeric quantity adds 0.
                 SumQty = SumQty + Val(treeStruct2.StockQty)
             Next

@@ -100,7 +100,11 @@ Public Class frmP01020
             txtPartNo.Visible = True
             txtQty.Visible = True
 
-            pnlMain.Tag = TvData
+            pnlSub.Tag = TvData
+            ' A carton box left ticked by a manual receipt is cleared, which restores this row's
+            ' layout from the Tag above. Set through CheckState, as under Mono setting Checked
+            ' raises no CheckStateChanged.
+            chkCarton.CheckState = CheckState.Unchecked
             ' Disabling the main panel keeps the tree selection fixed while the sub panel is open.
             ' F_ReceiptChange relies on that when it reads SelectedNode. Close and Save enable it
             ' again.
@@ -151,6 +155,8 @@ Public Class frmP01020
             txtPartNo.Enabled = True
             txtQty.Text = ""
             chkCarton.Visible = True
+            ' No row to restore when the carton box is unticked again.
+            pnlSub.Tag = Nothing
 
             pnlMain.Enabled = False
 
@@ -266,7 +272,8 @@ Public Class frmP01020
 
             TvData = CType(Me.pnlSub.Tag, treeViwData)
             txtPartNo.Text = TvData.PartNo
-            txtPartNo.Enabled = False
+            ' Only a manual receipt takes a part number; a change keeps the row's.
+            txtPartNo.Enabled = (lblState.Text = "Manual receipt")
             txtQty.Text = TvData.Qty
             txtQty.SelectionStart = 0
             txtQty.SelectionLength = (txtQty.Text.Length)

@@ -245,10 +245,12 @@ Public Class frmP01060
                 End If
             End If
         Else
-            ' While the popup is open, the first scan fills the part number. Each later numeric
-            ' scan adds to the quantity, e.g. "5" then scan "10" gives "15"; an empty box counts
-            ' as 0.
-            If cboPartNo.Text.Trim = "" Then
+            ' While the popup is open, a scan fills the carton box when it is ticked. Otherwise
+            ' the first scan fills the part number, and each later numeric scan adds to the
+            ' quantity, e.g. "5" then scan "10" gives "15"; an empty box counts as 0.
+            If chkCarton.Checked Then
+                txtCaton.Text = ScanData.Trim
+            ElseIf cboPartNo.Text.Trim = "" Then
                 cboPartNo.Text = ScanData.Trim
                 txtQty.Focus()
             ElseIf IsNumeric(ScanData) Then
@@ -297,6 +299,10 @@ Public Class frmP01060
 
             'Call procedure function.
             RtnDs = WebClient.StoredProcedure(sProdure, sAry_Para, sAry_Value)
+            If RtnDs.Code <> "E0000" Then
+                clsMessageBox.ErrorMsg(RtnDs.Msg, RtnDs.Code)
+                Exit Sub
+            End If
 
             cboPartNo.DataSource = RtnDs.dtSet.Tables(0)
             cboPartNo.DisplayMember = "MPART_NO"
@@ -464,9 +470,9 @@ Public Class frmP01060
                         .CartonBox = dt.Rows(0).Item("CARTONBOX").ToString.Trim
                         .MG_Gbn = ""
                         .PartNo = ""
-                        ' The root's Qty is row 0's TOTQTY, and the delete prompt shows this
-                        ' value.
-                        .Qty = dt.Rows(0).Item("TOTQTY").ToString.Trim
+                        ' The root's Qty is the sum of the rows' TOTQTY, and the delete prompt
+                        ' shows this value.
+                        .Qty = iTotalQty.ToString
                         .Location = dt.Rows(0).Item("LOCATION").ToString.Trim
                         .OccurDate = dt.Rows(0).Item("OCCUR_DT").ToString.Trim
 
@@ -480,8 +486,9 @@ Public Class frmP01060
             End If
 
             Me.treeViewList.CollapseAll()
-            ' This selects the node just added, which is the last one. If nothing was added and
-            ' the tree is empty, the index is -1 and the exception goes to the Catch.
+            ' This selects the node just added, which is the last one. An empty tree selects
+            ' nothing.
+            If Me.treeViewList.Nodes.Count = 0 Then Exit Sub
             Me.treeViewList.SelectedNode = Me.treeViewList.Nodes.Item(Me.treeViewList.Nodes.Count - 1)
             Me.treeViewList.SelectedNode.EnsureVisible()
             Me.treeViewList.SelectedNode.Expand()

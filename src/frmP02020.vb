@@ -550,7 +550,7 @@ Public Class frmP02020
                         End If
                         ltreeViewDatas.NodeType = "SUB"
                         ltreeViewDatas.PartNo = lidtData.Rows(liLoopDetail)("MPART_NO").ToString.Trim()
-                        ltreeViewDatas.IN_Qty = lidtData.Rows(liLoopDetail)("INV_QTY").ToString.Trim()
+                        ltreeViewDatas.INV_Qty = lidtData.Rows(liLoopDetail)("INV_QTY").ToString.Trim()
                         ltreeViewDatas.IN_Qty = lidtData.Rows(liLoopDetail)("IN_QTY").ToString.Trim()
                         ltreeViewDatas.ST_Loc = lidtData.Rows(liLoopDetail)("LOCATION").ToString.Trim()
                         ltreeViewDatas.ST_Qty = lidtData.Rows(liLoopDetail)("LOC_QTY").ToString.Trim()

@@ -365,6 +365,8 @@ Public Class frmP02060
             ' Every node is collapsed, then only the newest node is selected, scrolled into view
             ' and expanded.
             treeViewList.CollapseAll()      'TreeView _Last-Collapse All
+            ' An empty tree, when the carton's contents came back empty, selects nothing.
+            If treeViewList.Nodes.Count = 0 Then Exit Sub
             treeViewList.SelectedNode = treeViewList.Nodes.Item(treeViewList.Nodes.Count - 1)
             treeViewList.SelectedNode.EnsureVisible()
             treeViewList.SelectedNode.Expand()  'CurrentNode Expand

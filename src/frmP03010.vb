@@ -264,7 +264,8 @@ Public Class frmP03010
 
             Last_idx = treeViewList.Nodes.Count - 1
             ' Only top-level nodes are searched, from the last node back, so the last match wins.
-            ' Part and quantity are compared as text with StockQty.
+            ' A part label matches loose rows only, comparing part and quantity as text with
+            ' StockQty; a carton root carries its first row's part and quantity.
             For liIdx = Last_idx To 0 Step -1
                 ldvList = CType(treeViewList.Nodes(liIdx).Tag, treeViewData)
                 If asCartonBox.Trim.Length > 0 Then
@@ -276,7 +277,7 @@ Public Class frmP03010
                     Exit For
                 End If
 
-                If ldvList.PartNo = asPartNo And ldvList.StockQty = asQty Then
+                If ldvList.BarGbn <> "C" And ldvList.PartNo = asPartNo And ldvList.StockQty = asQty Then
                     liPos = liIdx
                     Exit For
                 End If

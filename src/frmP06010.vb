@@ -399,9 +399,12 @@ Public Class frmP06010
                     End If
 
                 Else
-                    ' In the manual panel, the first scan fills an empty part number and moves
-                    ' focus to quantity. Later scans are read as quantities.
-                    If cboPartNo.Text.Trim = "" Then
+                    ' In the manual panel, a scan fills the carton box when it is ticked.
+                    ' Otherwise the first scan fills an empty part number and moves focus to
+                    ' quantity, and later scans are read as quantities.
+                    If chkCarton.Checked Then
+                        txtCaton.Text = ScanData.Trim
+                    ElseIf cboPartNo.Text.Trim = "" Then
                         cboPartNo.Text = ScanData.Trim
                         txtQty.Focus()
                     Else
@@ -462,6 +465,10 @@ Public Class frmP06010
             larrOutput.Add(G_COMPANY.ToUpper.PadRight(40, " ")) 'Company
 
             lsResult = WebClient.StoredProcedure(lsSP, larrInput, larrOutput)
+            If lsResult.Code <> "E0000" Then
+                ErrorMsg(lsResult.Msg, lsResult.Code)
+                Exit Sub
+            End If
 
             cboPartNo.DataSource = lsResult.dtSet.Tables(0)
             cboPartNo.DisplayMember = "MPART_NO"
@@ -578,7 +585,7 @@ Public Class frmP06010
                             loDataChild = New treeViewData
 
                             loDataChild.NodeType = "SUB"
-                            loDataRoot.ActDate = ldt.Rows(liLoop2).Item("ACTDATE").ToString.Trim
+                            loDataChild.ActDate = ldt.Rows(liLoop2).Item("ACTDATE").ToString.Trim
                             loDataChild.Location = ldt.Rows(liLoop2).Item("LOCATION").ToString.Trim
                             loDataChild.CartonBox = ldt.Rows(liLoop2).Item("CARTONBOX").ToString.Trim
                             loDataChild.MG_Gbn = ldt.Rows(liLoop2).Item("MGGBN").ToString.Trim

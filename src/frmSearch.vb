@@ -101,8 +101,9 @@ Public Class frmSearch
             End If
 
             ' Values are compared as numbers, and an amount equal to stock is allowed. With stock
-            ' "600", 600 passes and 700 is refused.
-            If Val(loData.StockQty) < Val(txtQty.Text.Trim) Then
+            ' "600", 600 passes and 700 is refused. CDbl reads "1,000" whole, where Val stops at
+            ' the comma.
+            If Val(loData.StockQty) < CDbl(txtQty.Text.Trim) Then
                 ErrorMsg("Can not exceed the quantity in stock.", "")
                 Exit Sub
             End If

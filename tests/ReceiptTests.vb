@@ -42,7 +42,14 @@ Public Class ReceiptTests
             Scan("A002")
             Assert.Empty(Scan("PN100100000010"))
             Assert.Equal("S : [A002|000010] PN1001", receipt.lblMsg.Text)
-            Assert.Empty(Scan("3021560020100607-008018"))
+            receipt.btnAdd.PerformClick()
+            ' A click sets CheckState; under Mono, setting Checked raises no CheckStateChanged.
+            receipt.chkCarton.CheckState = CheckState.Checked
+            receipt.chkCarton.CheckState = CheckState.Unchecked
+            Assert.True(receipt.txtPartNo.Enabled)
+            receipt.chkCarton.CheckState = CheckState.Checked
+            receipt.txtPartNo.Text = "3021560020100607-008018"
+            Assert.Equal({"Completed."}, Boxes(Sub() receipt.btnSave.PerformClick()))
             Assert.Equal({"[000010/000100] PN1001", "[000030/000030] PN1003"}, Texts(receipt.treeViewList.Nodes))
             Assert.Equal({"[000010] A002"}, Texts(receipt.treeViewList.Nodes(0).Nodes))
             Assert.Equal({"[000030] A002  (3021560020100607-008018)"}, Texts(receipt.treeViewList.Nodes(1).Nodes))
@@ -50,6 +57,8 @@ Public Class ReceiptTests
 
             receipt.treeViewList.SelectedNode = receipt.treeViewList.Nodes(0).Nodes(0)
             receipt.btnChange.PerformClick()
+            receipt.txtQty.Text = "x"
+            Assert.Equal({"Only numbers can be input."}, Boxes(Sub() receipt.btnSave.PerformClick()))
             receipt.txtQty.Text = "15"
             Assert.Equal("Completed.", Boxes(Sub() receipt.btnSave.PerformClick()).Last())
             Assert.Equal("[000015] A002", receipt.treeViewList.Nodes(0).Nodes(0).Text)
@@ -114,6 +123,8 @@ Public Class ReceiptTests
             Assert.Empty(Scan("PN100100000030"))
             Scan("A002")
             Assert.Empty(Scan("3021560020100607-008017"))
+            Scan("A003")
+            Assert.Empty(Scan("3021560020100607-008019"))
         End Using
         Using main As frmMain = StartProgram()
             SignIn(main, "C100", "W200", "ADMIN", "1234")
@@ -125,9 +136,25 @@ Public Class ReceiptTests
             Assert.Empty(Scan("3021560020100607-008017"))
             Assert.Equal({"[L002] 3021560020100607-008017"}, Texts(receipt.treeViewList.Nodes).Where(Function(text) text.Contains("-")).ToArray())
             Assert.Equal({"Carton 3021560020100607-008017 is not on its way to warehouse W200."}, Scan("3021560020100607-008017"))
-            receipt.treeViewList.SelectedNode = receipt.treeViewList.Nodes.Cast(Of TreeNode).First(Function(node) node.Text.Contains("-"))
-            Assert.Equal("Completed.", Boxes(Sub() receipt.btnDelete.PerformClick()).Last())
-            Assert.Empty(Scan("3021560020100607-008017"))
+            receipt.btnAdd.PerformClick()
+            receipt.chkCarton.CheckState = CheckState.Checked
+            Scan("3021560020100607-008019")
+            Assert.Equal("3021560020100607-008019", receipt.txtCaton.Text)
+            Assert.Equal({"Would you like to save?", "Completed."}, Boxes(Sub() receipt.btnSave.PerformClick()))
+            receipt.treeViewList.SelectedNode = receipt.treeViewList.Nodes.Cast(Of TreeNode).Last()
+            Dim deleted As List(Of String) = Boxes(Sub() receipt.btnDelete.PerformClick())
+            Assert.Equal({"Carton  : 3021560020100607-008019" & vbNewLine & "Qty     : 30" & vbNewLine & "Location: L002" & vbNewLine & "Would you like delete?", "Completed."}, deleted)
+            Assert.Empty(Scan("3021560020100607-008019"))
+
+            main.mnuItem2.PerformClick()
+            Dim client As clsWebClient = WebClient
+            WebClient = New clsWebClient("http://127.0.0.1:9/Pelvavio_WebService.asmx")
+            Try
+                Screen(Of frmMainMenu)(main).btnReceipt.PerformClick()
+                Assert.Equal({"Can not connect Server.", "Can not connect Server."}, Boxes(Sub() Screen(Of frmP01000)(main).btnWarehouse.PerformClick()))
+            Finally
+                WebClient = client
+            End Try
         End Using
     End Sub
 End Class

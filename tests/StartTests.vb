@@ -89,8 +89,37 @@ Public Class StartTests
                 Assert.Contains("Can not connect Server.", texts)
                 Assert.Equal({"Please select warehouse"}, Boxes(Sub() LoginScreen(main).btnLogin.PerformClick()))
             End Using
+            Using server As New Net.HttpListener
+                server.Prefixes.Add("http://127.0.0.1:9102/")
+                server.Start()
+                Dim answer As New Threading.Thread(Sub() FailAfterOpen(server)) With {.IsBackground = True}
+                answer.Start()
+                WebClient = New clsWebClient("http://127.0.0.1:9102/Pelvavio_WebService.asmx")
+                texts.Clear()
+                StartProgram(texts).Dispose()
+                Assert.Contains("Deadlock on the server", texts)
+            End Using
         Finally
             WebClient = client
+        End Try
+    End Sub
+
+    ''' <summary>A server that opens sessions as the service does and fails every other call with a SOAP fault.</summary>
+    Private Sub FailAfterOpen(ByVal server As Net.HttpListener)
+        Try
+            Do
+                Dim context As Net.HttpListenerContext = server.GetContext()
+                Dim opening As Boolean = New IO.StreamReader(context.Request.InputStream).ReadToEnd().Contains("<OpenWebService")
+                Dim body As String = If(opening, "<OpenWebServiceResponse xmlns=""http://tempuri.org/""><OpenWebServiceResult>1</OpenWebServiceResult></OpenWebServiceResponse>",
+                                        "<soap:Fault><faultcode>soap:Server</faultcode><faultstring>Deadlock on the server</faultstring></soap:Fault>")
+                Dim bytes As Byte() = Text.Encoding.UTF8.GetBytes("<soap:Envelope xmlns:soap=""http://schemas.xmlsoap.org/soap/envelope/""><soap:Body>" & body & "</soap:Body></soap:Envelope>")
+                context.Response.StatusCode = If(opening, 200, 500)
+                context.Response.ContentType = "text/xml; charset=utf-8"
+                context.Response.OutputStream.Write(bytes, 0, bytes.Length)
+                context.Response.Close()
+            Loop
+        Catch ex As Net.HttpListenerException
+            ' The test is over and has closed the server.
         End Try
     End Sub
 End Class

@@ -33,6 +33,22 @@ Public Class StockWorkTests
             Assert.Empty(move.treeViewList.Nodes)
             Scan("B002")
             Assert.Equal({"[01-12-26|000040] PN1001", "[01-12-26] 3021560020100607-008017"}, Texts(move.treeViewList).OrderBy(Function(text) text.Length).ToArray())
+
+            Scan("A001")
+            move.treeViewList.SelectedNode = move.treeViewList.Nodes(1)
+            move.txtMoveQty.Text = "15"
+            move.cboMoveLoc.SelectedValue = "A003"
+            Assert.Equal("Completed.", Boxes(Sub() move.btnMove.PerformClick()).Last())
+            move.txtMoveQty.Text = ""
+            Scan("A003")
+            Scan("PN100200000015")
+            Assert.Same(move.treeViewList.Nodes(0), move.treeViewList.SelectedNode)
+            Assert.EndsWith("|000015] PN1002", move.treeViewList.SelectedNode.Text)
+
+            ' Each scan leaves one handler on the reader, so no label is reported twice.
+            Dim reader As Object = GetType(clsSymbolScan).GetField("MyReader", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Main_Reader)
+            Dim notify As [Delegate] = CType(reader.GetType().GetField("ReadNotifyEvent", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(reader), [Delegate])
+            Assert.Single(notify.GetInvocationList())
         End Using
     End Sub
 
@@ -120,6 +136,11 @@ Public Class StockWorkTests
             Assert.Empty(Scan("3021560020100607-008019"))
             Assert.Equal("[Y] 3021560020100607-008019", count.treeViewList.Nodes(0).Text)
             Assert.Equal({"This item is already counted at A003."}, Scan("3021560020100607-008019"))
+            count.btnManual.PerformClick()
+            count.chkCarton.CheckState = CheckState.Checked
+            Scan("3021560020100607-008019")
+            Assert.Equal("3021560020100607-008019", count.txtCaton.Text)
+            Assert.Equal({"Would you like to save?", "This item is already counted at A003."}, Boxes(Sub() count.btnSave.PerformClick()))
         End Using
     End Sub
 

@@ -54,7 +54,7 @@ Public Class clsControlManager
             Cursor.Current = Cursors.Default
         End Try
     End Sub
-    Public Shared Sub SetFormCenterPositoin(ByVal ParentControl As Control, ByVal con As Control)
+    Public Shared Sub SetFormCenterPosition(ByVal ParentControl As Control, ByVal con As Control)
         Dim WidthX As Integer = ParentControl.Width
         Dim HeightX As Integer = ParentControl.Height
         ' Centred horizontally, top 100 above the parent's midline. E.g. parent 240x320, con 200

@@ -18,7 +18,7 @@ Public Class clsMessageBox
             MessageBox.Show(msg, "[" & Title & "] Error", MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
         End If
     End Sub
-    Public Shared Function QuesionMsg(ByVal msg As String) As DialogResult
+    Public Shared Function QuestionMsg(ByVal msg As String) As DialogResult
         Dim re As New DialogResult
         ' No is the default, so pressing Enter does not confirm.
         re = MessageBox.Show(msg, "[Question]", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2)

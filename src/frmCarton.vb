@@ -173,7 +173,7 @@ Public Class frmCarton
             End If
 
             ' Nothing is sent unless the user answers Yes.
-            If clsMessageBox.QuesionMsg("Disassemble a carton box?") <> vbYes Then
+            If clsMessageBox.QuestionMsg("Disassemble a carton box?") <> vbYes Then
                 Exit Sub
             End If
             Dim company As String = ""

@@ -29,7 +29,7 @@ Public Class frmMain
         ' nothing.
         Select Case mnuItem2.Text.ToUpper
             Case "EXIT"
-                If clsMessageBox.QuesionMsg("Program exit?") = Windows.Forms.DialogResult.Yes Then
+                If clsMessageBox.QuestionMsg("Program exit?") = Windows.Forms.DialogResult.Yes Then
                     Me.Close()
                 End If
 

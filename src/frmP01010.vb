@@ -336,7 +336,7 @@ Public Class frmP01010
 
             ' A carton node's Tag holds the treeViewData built in S_Receipt.
             treeStruct = treeViewList.SelectedNode.Tag
-            If clsMessageBox.QuesionMsg("[" & treeStruct.CartonBox & "]" & Chr(13) & Chr(10) & "Delete the carton box?") <> Windows.Forms.DialogResult.Yes Then
+            If clsMessageBox.QuestionMsg("[" & treeStruct.CartonBox & "]" & Chr(13) & Chr(10) & "Delete the carton box?") <> Windows.Forms.DialogResult.Yes Then
                 Exit Sub
             End If
 

@@ -258,8 +258,8 @@ Public Class frmP01020
             txtQty.Visible = False
             ' Carton mode widens the box over the hidden label. 8 + 198 = 206 is the same right
             ' edge as 61 + 145.
-            txtPartNo.Location = New Point(GetDpiRation(8), GetDpiRation(34))
-            txtPartNo.Width = GetDpiRation(198)
+            txtPartNo.Location = New Point(GetDpiRatio(8), GetDpiRatio(34))
+            txtPartNo.Width = GetDpiRatio(198)
             txtPartNo.Text = ""
             txtPartNo.Enabled = True
             txtPartNo.Focus()
@@ -267,8 +267,8 @@ Public Class frmP01020
             lblPart.Visible = True
             lblQty.Visible = True
             txtQty.Visible = True
-            txtPartNo.Location = New Point(GetDpiRation(61), GetDpiRation(34))
-            txtPartNo.Width = GetDpiRation(145)
+            txtPartNo.Location = New Point(GetDpiRatio(61), GetDpiRatio(34))
+            txtPartNo.Width = GetDpiRatio(145)
 
             TvData = CType(Me.pnlSub.Tag, treeViwData)
             txtPartNo.Text = TvData.PartNo
@@ -703,9 +703,9 @@ Public Class frmP01020
             End If
 
             If TvData.Bar_Gbn = "C" Then
-                If clsMessageBox.QuesionMsg("Carton box : " & TvData.Cartonbox & vbNewLine & "Would you like to delete?") <> DialogResult.Yes Then Exit Sub
+                If clsMessageBox.QuestionMsg("Carton box : " & TvData.Cartonbox & vbNewLine & "Would you like to delete?") <> DialogResult.Yes Then Exit Sub
             Else
-                If clsMessageBox.QuesionMsg("PartNo. : " & TvData.PartNo & vbNewLine _
+                If clsMessageBox.QuestionMsg("PartNo. : " & TvData.PartNo & vbNewLine _
                                             & "Qty     : " & TvData.Qty & vbNewLine _
                                             & "Location: " & TvData.Loction & vbNewLine _
                                             & "Would you like to delete?") <> DialogResult.Yes Then Exit Sub
@@ -790,7 +790,7 @@ Public Class frmP01020
             ' The selection cannot have changed since btnChange_Click because pnlMain is disabled.
             Dim TvData As treeViwData = CType(treeViewList.SelectedNode.Tag, treeViwData)
 
-            If clsMessageBox.QuesionMsg("PartNo. : " & TvData.PartNo & vbNewLine _
+            If clsMessageBox.QuestionMsg("PartNo. : " & TvData.PartNo & vbNewLine _
                                         & "Qty     : " & TvData.Qty & vbNewLine _
                                         & "Location: " & TvData.Loction & vbNewLine _
                                         & "================" & vbNewLine _

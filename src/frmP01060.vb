@@ -68,7 +68,7 @@ Public Class frmP01060
                     clsMessageBox.ErrorMsg("Enter barcode of cartonbox.", "")
                     Exit Sub
                 End If
-                If clsMessageBox.QuesionMsg("Would you like to save?") <> Windows.Forms.DialogResult.Yes Then
+                If clsMessageBox.QuestionMsg("Would you like to save?") <> Windows.Forms.DialogResult.Yes Then
                     Exit Sub
                 End If
                 If F_Receipt(txtCaton.Text.Trim, "", "", "") = True Then
@@ -87,7 +87,7 @@ Public Class frmP01060
                     clsMessageBox.ErrorMsg("Only numbers can be input.", "")
                     Exit Sub
                 End If
-                If clsMessageBox.QuesionMsg("Would you like to save?") <> Windows.Forms.DialogResult.Yes Then
+                If clsMessageBox.QuestionMsg("Would you like to save?") <> Windows.Forms.DialogResult.Yes Then
                     Exit Sub
                 End If
                 ' cboType is hidden and S_INIT_FORM sets it to "M". Nothing else in this form
@@ -144,10 +144,10 @@ Public Class frmP01060
             lblQty.Visible = False
             txtQty.Visible = False
 
-            ' GetDpiRation scales designer coordinates to the device. The carton box takes the
+            ' GetDpiRatio scales designer coordinates to the device. The carton box takes the
             ' place and width of the hidden part-number row.
-            txtCaton.Location = New Point(GetDpiRation(7), GetDpiRation(33))
-            txtCaton.Width = GetDpiRation(206)
+            txtCaton.Location = New Point(GetDpiRatio(7), GetDpiRatio(33))
+            txtCaton.Width = GetDpiRatio(206)
             txtCaton.Visible = True
             txtCaton.Text = ""
             txtCaton.Focus()
@@ -677,7 +677,7 @@ Public Class frmP01060
                        "Would you like delete?"
             End If
 
-            If clsMessageBox.QuesionMsg(sAns) <> Windows.Forms.DialogResult.Yes Then
+            If clsMessageBox.QuestionMsg(sAns) <> Windows.Forms.DialogResult.Yes Then
                 Exit Sub
             End If
 

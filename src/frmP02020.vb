@@ -200,8 +200,8 @@ Public Class frmP02020
 
             ' The carton barcode box widens to the same right edge as before: 8 + 198 = 61 + 145 =
             ' 206.
-            txtPartNo.Location = New Point(GetDpiRation(8), GetDpiRation(61))
-            txtPartNo.Width = GetDpiRation(198)
+            txtPartNo.Location = New Point(GetDpiRatio(8), GetDpiRatio(61))
+            txtPartNo.Width = GetDpiRatio(198)
             txtPartNo.Text = ""
             txtPartNo.Enabled = True
             txtPartNo.Focus()
@@ -213,8 +213,8 @@ Public Class frmP02020
             lblLocation.Visible = True
             txtLocation.Visible = True
 
-            txtPartNo.Location = New Point(GetDpiRation(61), GetDpiRation(61))
-            txtPartNo.Width = GetDpiRation(145)
+            txtPartNo.Location = New Point(GetDpiRatio(61), GetDpiRatio(61))
+            txtPartNo.Width = GetDpiRatio(145)
 
             treeViewDatas = CType(pnlSub.Tag, treeViewData)
 
@@ -677,7 +677,7 @@ Public Class frmP02020
             ' sent again with the condition flag changed from Y to N. On No, the function returns
             ' False and leaves lblMsg unchanged.
             If Result.Code = "RETURN" Then
-                If clsMessageBox.QuesionMsg(Result.Msg) = DialogResult.Yes Then
+                If clsMessageBox.QuestionMsg(Result.Msg) = DialogResult.Yes Then
                     alParameter.Clear()
                     alDataParm.Clear()
 

@@ -464,7 +464,7 @@ Public Class frmP02060
             ' with the last field "N" and that reply goes through the checks below. On No the call
             ' returns False and the status line is left unchanged.
             If ResultStruct.Code = "RETURN" Then
-                If clsMessageBox.QuesionMsg(ResultStruct.Msg) = DialogResult.Yes Then
+                If clsMessageBox.QuestionMsg(ResultStruct.Msg) = DialogResult.Yes Then
                     Params.Clear()
                     Values.Clear()
 

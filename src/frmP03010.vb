@@ -528,7 +528,7 @@ Public Class frmP03010
                 Exit Sub
             End If
 
-            If clsMessageBox.QuesionMsg("Change the location?") = DialogResult.Yes Then
+            If clsMessageBox.QuestionMsg("Change the location?") = DialogResult.Yes Then
             Else
                 Exit Sub
             End If

@@ -400,7 +400,7 @@ Public Class frmP04010
                 Exit Sub
             End If
 
-            If clsMessageBox.QuesionMsg("Would you like to change?") <> Windows.Forms.DialogResult.Yes Then
+            If clsMessageBox.QuestionMsg("Would you like to change?") <> Windows.Forms.DialogResult.Yes Then
                 Exit Sub
             End If
 
@@ -493,7 +493,7 @@ Public Class frmP04010
                 Exit Sub
             End If
 
-            If clsMessageBox.QuesionMsg("Would you like delete?") <> Windows.Forms.DialogResult.Yes Then
+            If clsMessageBox.QuestionMsg("Would you like delete?") <> Windows.Forms.DialogResult.Yes Then
                 Exit Sub
             End If
 

@@ -92,7 +92,7 @@ Public Class frmP06010
                 Exit Sub
             End If
 
-            If QuesionMsg("Would you like to save?") <> DialogResult.Yes Then
+            If QuestionMsg("Would you like to save?") <> DialogResult.Yes Then
                 Exit Sub
             End If
 
@@ -124,7 +124,7 @@ Public Class frmP06010
                 Exit Sub
             End If
 
-            If QuesionMsg("Would you like to save?") <> DialogResult.Yes Then
+            If QuestionMsg("Would you like to save?") <> DialogResult.Yes Then
                 Exit Sub
             End If
 
@@ -154,7 +154,7 @@ Public Class frmP06010
                 Exit Sub
             End If
 
-            If QuesionMsg("Would you like to delete?") <> DialogResult.Yes Then
+            If QuestionMsg("Would you like to delete?") <> DialogResult.Yes Then
                 Exit Sub
             End If
 
@@ -180,7 +180,7 @@ Public Class frmP06010
         Try
             Windows.Forms.Cursor.Current = Cursors.WaitCursor
 
-            If QuesionMsg("Would you like to confirm?") <> DialogResult.Yes Then
+            If QuestionMsg("Would you like to confirm?") <> DialogResult.Yes Then
                 Exit Sub
             End If
 
@@ -222,7 +222,7 @@ Public Class frmP06010
                 Exit Sub
             End If
 
-            If QuesionMsg("Would you like to reset?") <> DialogResult.Yes Then
+            If QuestionMsg("Would you like to reset?") <> DialogResult.Yes Then
                 Exit Sub
             End If
 
@@ -263,9 +263,9 @@ Public Class frmP06010
 
             ' Carton mode widens the carton box to span the label area. The other branch puts it
             ' back where the part number box sits. Both use designer pixel values passed through
-            ' GetDpiRation.
-            txtCaton.Location = New Point(GetDpiRation(7), GetDpiRation(33))
-            txtCaton.Width = GetDpiRation(206)
+            ' GetDpiRatio.
+            txtCaton.Location = New Point(GetDpiRatio(7), GetDpiRatio(33))
+            txtCaton.Width = GetDpiRatio(206)
 
             txtCaton.Visible = True
         Else
@@ -275,8 +275,8 @@ Public Class frmP06010
             txtQty.Visible = True
             txtCaton.Visible = False
 
-            txtCaton.Location = New Point(GetDpiRation(51), GetDpiRation(33))
-            txtCaton.Width = GetDpiRation(162)
+            txtCaton.Location = New Point(GetDpiRatio(51), GetDpiRatio(33))
+            txtCaton.Width = GetDpiRatio(162)
 
         End If
         ' Switching mode discards anything already entered in either mode.
@@ -755,7 +755,7 @@ Public Class frmP06010
             ' "RETURN" makes the server's message a yes/no question. Only No cancels. Any other
             ' answer resends the same payload with the stock flag "N" in place of "ADD" or "Y".
             If lsResult.Code = "RETURN" Then  'NEGATIVE STOCK 
-                If QuesionMsg(lsResult.Msg) = DialogResult.No Then
+                If QuestionMsg(lsResult.Msg) = DialogResult.No Then
                     F_SilsaAdd = False
                     Exit Function
                 Else

@@ -108,7 +108,7 @@ Public Class frmSearch
                 Exit Sub
             End If
 
-            If QuesionMsg("Would you like to issue?") = Windows.Forms.DialogResult.Yes Then
+            If QuestionMsg("Would you like to issue?") = Windows.Forms.DialogResult.Yes Then
                 mResult = "OK"
                 mLocation = loData.Location
                 mPartNo = loData.PartNo

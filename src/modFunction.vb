@@ -66,7 +66,7 @@ Module modFunction
 
     End Function
 
-    Public Function GF_GET_INVOICE(ByVal InoviceType As String) As DataTable
+    Public Function GF_GET_INVOICE(ByVal InvoiceType As String) As DataTable
 
         'Init Parameter
         Dim ArrayName As New ArrayList
@@ -95,7 +95,7 @@ Module modFunction
             ArrayValue.Add(G_IP)
             ArrayValue.Add(G_USER_ID)
             ' Same 40+40 layout as the location request, with the invoice type as the second part.
-            ArrayValue.Add(G_COMPANY.ToUpper.PadRight(40, " "c) & InoviceType.ToUpper.PadRight(40, " "c))
+            ArrayValue.Add(G_COMPANY.ToUpper.PadRight(40, " "c) & InvoiceType.ToUpper.PadRight(40, " "c))
 
             'Call web service
             Result = WebClient.StoredProcedure(spName, ArrayName, ArrayValue)
@@ -121,7 +121,7 @@ Module modFunction
 
     End Function
 
-    Public Function GetDpiRation(ByVal Size As Integer) As Integer
+    Public Function GetDpiRatio(ByVal Size As Integer) As Integer
         ' Screens 640 pixels tall get doubled sizes, for example 20 becomes 40. All other heights
         ' return the size unchanged.
         If System.Windows.Forms.Screen.PrimaryScreen.Bounds.Height = 640 Then

@@ -24,7 +24,7 @@ Partial Class frmMainMenu
         Me.btnIssue = New System.Windows.Forms.Button
         Me.btnLocationMove = New System.Windows.Forms.Button
         Me.btnInventory = New System.Windows.Forms.Button
-        Me.btnDefact = New System.Windows.Forms.Button
+        Me.btnDefect = New System.Windows.Forms.Button
         Me.btnPartChange = New System.Windows.Forms.Button
         Me.PictureBox1 = New System.Windows.Forms.PictureBox
         Me.SuspendLayout()
@@ -77,17 +77,17 @@ Partial Class frmMainMenu
         Me.btnInventory.TabStop = False
         Me.btnInventory.Text = "Inventory"
         '
-        'btnDefact
+        'btnDefect
         '
-        Me.btnDefact.BackColor = System.Drawing.Color.SteelBlue
-        Me.btnDefact.Font = New System.Drawing.Font("Tahoma", 12.0!, System.Drawing.FontStyle.Bold)
-        Me.btnDefact.ForeColor = System.Drawing.Color.White
-        Me.btnDefact.Location = New System.Drawing.Point(32, 165)
-        Me.btnDefact.Name = "btnDefact"
-        Me.btnDefact.Size = New System.Drawing.Size(180, 32)
-        Me.btnDefact.TabIndex = 46
-        Me.btnDefact.TabStop = False
-        Me.btnDefact.Text = "Defect Hold"
+        Me.btnDefect.BackColor = System.Drawing.Color.SteelBlue
+        Me.btnDefect.Font = New System.Drawing.Font("Tahoma", 12.0!, System.Drawing.FontStyle.Bold)
+        Me.btnDefect.ForeColor = System.Drawing.Color.White
+        Me.btnDefect.Location = New System.Drawing.Point(32, 165)
+        Me.btnDefect.Name = "btnDefect"
+        Me.btnDefect.Size = New System.Drawing.Size(180, 32)
+        Me.btnDefect.TabIndex = 46
+        Me.btnDefect.TabStop = False
+        Me.btnDefect.Text = "Defect Hold"
         '
         'btnPartChange
         '
@@ -117,7 +117,7 @@ Partial Class frmMainMenu
         Me.AutoScroll = True
         Me.Controls.Add(Me.btnPartChange)
         Me.Controls.Add(Me.btnInventory)
-        Me.Controls.Add(Me.btnDefact)
+        Me.Controls.Add(Me.btnDefect)
         Me.Controls.Add(Me.btnLocationMove)
         Me.Controls.Add(Me.btnIssue)
         Me.Controls.Add(Me.btnReceipt)
@@ -131,7 +131,7 @@ Partial Class frmMainMenu
     Friend WithEvents btnIssue As System.Windows.Forms.Button
     Friend WithEvents btnLocationMove As System.Windows.Forms.Button
     Friend WithEvents btnInventory As System.Windows.Forms.Button
-    Friend WithEvents btnDefact As System.Windows.Forms.Button
+    Friend WithEvents btnDefect As System.Windows.Forms.Button
     Friend WithEvents btnPartChange As System.Windows.Forms.Button
     Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
 

@@ -29,7 +29,7 @@ Public Class frmMainMenu
         clsControlManager.SetChildChangeControls(Parent, New frmP04010, "PartNo.Change")
     End Sub
 
-    Private Sub btnDefact_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDefact.Click
+    Private Sub btnDefect_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDefect.Click
         clsControlManager.SetChildChangeControls(Parent, New frmP05010, "Defact Hold")
     End Sub
 

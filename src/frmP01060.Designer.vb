@@ -44,7 +44,7 @@ Partial Class frmP01060
         Me.btnClose = New System.Windows.Forms.Button
         Me.txtQty = New System.Windows.Forms.TextBox
         Me.lblQty = New System.Windows.Forms.Label
-        Me.txtCaton = New System.Windows.Forms.TextBox
+        Me.txtCarton = New System.Windows.Forms.TextBox
         Me.lblPart = New System.Windows.Forms.Label
         Me.PictureBox2 = New System.Windows.Forms.PictureBox
         Me.pnlMain.SuspendLayout()
@@ -170,7 +170,7 @@ Partial Class frmP01060
         Me.pnlSub.Controls.Add(Me.btnClose)
         Me.pnlSub.Controls.Add(Me.txtQty)
         Me.pnlSub.Controls.Add(Me.lblQty)
-        Me.pnlSub.Controls.Add(Me.txtCaton)
+        Me.pnlSub.Controls.Add(Me.txtCarton)
         Me.pnlSub.Controls.Add(Me.lblPart)
         Me.pnlSub.Controls.Add(Me.PictureBox2)
         Me.pnlSub.Location = New System.Drawing.Point(244, 78)
@@ -237,13 +237,13 @@ Partial Class frmP01060
         Me.lblQty.Size = New System.Drawing.Size(64, 19)
         Me.lblQty.Text = "Qty"
         '
-        'txtCaton
+        'txtCarton
         '
-        Me.txtCaton.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(128, Byte), Integer))
-        Me.txtCaton.Location = New System.Drawing.Point(51, 34)
-        Me.txtCaton.Name = "txtCaton"
-        Me.txtCaton.Size = New System.Drawing.Size(162, 21)
-        Me.txtCaton.TabIndex = 7
+        Me.txtCarton.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(128, Byte), Integer))
+        Me.txtCarton.Location = New System.Drawing.Point(51, 34)
+        Me.txtCarton.Name = "txtCarton"
+        Me.txtCarton.Size = New System.Drawing.Size(162, 21)
+        Me.txtCarton.TabIndex = 7
         '
         'lblPart
         '
@@ -295,7 +295,7 @@ Partial Class frmP01060
     Friend WithEvents btnClose As System.Windows.Forms.Button
     Friend WithEvents txtQty As System.Windows.Forms.TextBox
     Friend WithEvents lblQty As System.Windows.Forms.Label
-    Friend WithEvents txtCaton As System.Windows.Forms.TextBox
+    Friend WithEvents txtCarton As System.Windows.Forms.TextBox
     Friend WithEvents lblPart As System.Windows.Forms.Label
     Friend WithEvents PictureBox2 As System.Windows.Forms.PictureBox
 

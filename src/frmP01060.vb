@@ -42,7 +42,7 @@ Public Class frmP01060
         End If
         ' The main panel stays disabled while the popup is open. btnClose_Click re-enables it.
         pnlMain.Enabled = False
-        txtCaton.Visible = False
+        txtCarton.Visible = False
         cboPartNo.SelectedIndex = -1
         cboPartNo.Text = ""
         txtQty.Text = ""
@@ -64,14 +64,14 @@ Public Class frmP01060
             System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
 
             If chkCarton.Checked Then
-                If txtCaton.Text.Trim.Length = 0 Then
+                If txtCarton.Text.Trim.Length = 0 Then
                     clsMessageBox.ErrorMsg("Enter barcode of cartonbox.", "")
                     Exit Sub
                 End If
                 If clsMessageBox.QuestionMsg("Would you like to save?") <> Windows.Forms.DialogResult.Yes Then
                     Exit Sub
                 End If
-                If F_Receipt(txtCaton.Text.Trim, "", "", "") = True Then
+                If F_Receipt(txtCarton.Text.Trim, "", "", "") = True Then
                     clsMessageBox.InfoMsg("Completed.")
                 Else
                     Exit Sub
@@ -146,17 +146,17 @@ Public Class frmP01060
 
             ' GetDpiRatio scales designer coordinates to the device. The carton box takes the
             ' place and width of the hidden part-number row.
-            txtCaton.Location = New Point(GetDpiRatio(7), GetDpiRatio(33))
-            txtCaton.Width = GetDpiRatio(206)
-            txtCaton.Visible = True
-            txtCaton.Text = ""
-            txtCaton.Focus()
+            txtCarton.Location = New Point(GetDpiRatio(7), GetDpiRatio(33))
+            txtCarton.Width = GetDpiRatio(206)
+            txtCarton.Visible = True
+            txtCarton.Text = ""
+            txtCarton.Focus()
         Else
             lblPart.Visible = True
             cboPartNo.Visible = True
             lblQty.Visible = True
             txtQty.Visible = True
-            txtCaton.Visible = False
+            txtCarton.Visible = False
             cboPartNo.SelectedIndex = -1
             txtQty.Text = ""
             cboPartNo.Focus()
@@ -169,15 +169,15 @@ Public Class frmP01060
         End If
     End Sub
 
-    Private Sub txtCaton_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtCaton.TextChanged
+    Private Sub txtCarton_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtCarton.TextChanged
         ' Reassigning Text moves the caret, so its position is saved and restored after
         ' upper-casing.
-        Dim lnCurPos As Integer = txtCaton.SelectionStart
-        txtCaton.Text = txtCaton.Text.ToUpper
-        txtCaton.Select(lnCurPos, 0)
+        Dim lnCurPos As Integer = txtCarton.SelectionStart
+        txtCarton.Text = txtCarton.Text.ToUpper
+        txtCarton.Select(lnCurPos, 0)
     End Sub
 
-    Private Sub txtCaton_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtCaton.KeyDown
+    Private Sub txtCarton_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtCarton.KeyDown
         If e.KeyCode = Windows.Forms.Keys.Enter Then
             btnSave_Click(Nothing, Nothing)
         End If
@@ -249,7 +249,7 @@ Public Class frmP01060
             ' the first scan fills the part number, and each later numeric scan adds to the
             ' quantity, e.g. "5" then scan "10" gives "15"; an empty box counts as 0.
             If chkCarton.Checked Then
-                txtCaton.Text = ScanData.Trim
+                txtCarton.Text = ScanData.Trim
             ElseIf cboPartNo.Text.Trim = "" Then
                 cboPartNo.Text = ScanData.Trim
                 txtQty.Focus()

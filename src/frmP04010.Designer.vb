@@ -33,9 +33,9 @@ Partial Class frmP04010
         Me.btnChange = New System.Windows.Forms.Button()
         Me.treeViewList = New System.Windows.Forms.TreeView()
         Me.Panel3 = New System.Windows.Forms.Panel()
-        Me.txtChangQty = New System.Windows.Forms.TextBox()
+        Me.txtChangeQty = New System.Windows.Forms.TextBox()
         Me.Label8 = New System.Windows.Forms.Label()
-        Me.txtChangPartNo = New System.Windows.Forms.TextBox()
+        Me.txtChangePartNo = New System.Windows.Forms.TextBox()
         Me.Label9 = New System.Windows.Forms.Label()
         Me.Panel3.SuspendLayout()
         Me.SuspendLayout()
@@ -119,22 +119,22 @@ Partial Class frmP04010
         '
         Me.Panel3.AutoScroll = True
         Me.Panel3.BackColor = System.Drawing.Color.LightSkyBlue
-        Me.Panel3.Controls.Add(Me.txtChangQty)
+        Me.Panel3.Controls.Add(Me.txtChangeQty)
         Me.Panel3.Controls.Add(Me.Label8)
-        Me.Panel3.Controls.Add(Me.txtChangPartNo)
+        Me.Panel3.Controls.Add(Me.txtChangePartNo)
         Me.Panel3.Controls.Add(Me.Label9)
         Me.Panel3.Location = New System.Drawing.Point(8, 178)
         Me.Panel3.Name = "Panel3"
         Me.Panel3.Size = New System.Drawing.Size(224, 54)
         '
-        'txtChangQty
+        'txtChangeQty
         '
-        Me.txtChangQty.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(128, Byte), Integer))
-        Me.txtChangQty.Location = New System.Drawing.Point(74, 28)
-        Me.txtChangQty.Name = "txtChangQty"
-        Me.txtChangQty.Size = New System.Drawing.Size(145, 21)
-        Me.txtChangQty.TabIndex = 51
-        Me.txtChangQty.Text = "500"
+        Me.txtChangeQty.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(128, Byte), Integer))
+        Me.txtChangeQty.Location = New System.Drawing.Point(74, 28)
+        Me.txtChangeQty.Name = "txtChangeQty"
+        Me.txtChangeQty.Size = New System.Drawing.Size(145, 21)
+        Me.txtChangeQty.TabIndex = 51
+        Me.txtChangeQty.Text = "500"
         '
         'Label8
         '
@@ -143,14 +143,14 @@ Partial Class frmP04010
         Me.Label8.Size = New System.Drawing.Size(85, 19)
         Me.Label8.Text = "Qty"
         '
-        'txtChangPartNo
+        'txtChangePartNo
         '
-        Me.txtChangPartNo.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(128, Byte), Integer))
-        Me.txtChangPartNo.Location = New System.Drawing.Point(74, 4)
-        Me.txtChangPartNo.Name = "txtChangPartNo"
-        Me.txtChangPartNo.Size = New System.Drawing.Size(145, 21)
-        Me.txtChangPartNo.TabIndex = 15
-        Me.txtChangPartNo.Text = "500"
+        Me.txtChangePartNo.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(128, Byte), Integer))
+        Me.txtChangePartNo.Location = New System.Drawing.Point(74, 4)
+        Me.txtChangePartNo.Name = "txtChangePartNo"
+        Me.txtChangePartNo.Size = New System.Drawing.Size(145, 21)
+        Me.txtChangePartNo.TabIndex = 15
+        Me.txtChangePartNo.Text = "500"
         '
         'Label9
         '
@@ -189,7 +189,7 @@ Partial Class frmP04010
     Friend WithEvents treeViewList As System.Windows.Forms.TreeView
     Friend WithEvents Panel3 As System.Windows.Forms.Panel
     Friend WithEvents Label8 As System.Windows.Forms.Label
-    Friend WithEvents txtChangPartNo As System.Windows.Forms.TextBox
+    Friend WithEvents txtChangePartNo As System.Windows.Forms.TextBox
     Friend WithEvents Label9 As System.Windows.Forms.Label
-    Friend WithEvents txtChangQty As System.Windows.Forms.TextBox
+    Friend WithEvents txtChangeQty As System.Windows.Forms.TextBox
 End Class

@@ -45,8 +45,8 @@ Public Class frmP04010
         cboLocation.SelectedIndex = -1
 
         Me.treeViewList.Nodes.Clear()
-        Me.txtChangPartNo.Text = ""
-        Me.txtChangQty.Text = ""
+        Me.txtChangePartNo.Text = ""
+        Me.txtChangeQty.Text = ""
     End Sub
 
     Private Sub btnChange_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnChange.Click
@@ -61,12 +61,12 @@ Public Class frmP04010
         Me.treeViewList.Nodes.Clear()
     End Sub
 
-    Private Sub txtChangPartNo_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtChangPartNo.TextChanged
+    Private Sub txtChangePartNo_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtChangePartNo.TextChanged
         ' Reassigning Text moves the caret, so the previous position is restored after
         ' upper-casing.
-        Dim Selection As Integer = Me.txtChangPartNo.SelectionStart
-        Me.txtChangPartNo.Text = Me.txtChangPartNo.Text.ToUpper
-        Me.txtChangPartNo.Select(Selection, 0)
+        Dim Selection As Integer = Me.txtChangePartNo.SelectionStart
+        Me.txtChangePartNo.Text = Me.txtChangePartNo.Text.ToUpper
+        Me.txtChangePartNo.Select(Selection, 0)
     End Sub
 
     Private Sub treeViewList_AfterSelect(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles treeViewList.AfterSelect
@@ -104,17 +104,17 @@ Public Class frmP04010
             ' Set Tag Value
             If u_treeData.NodeType = "ROOT" AndAlso u_treeData.BarGbn = "C" Then
                 ' 부모전체 선택 시 Text하단 Control 잠금
-                txtChangPartNo.Text = ""
-                txtChangQty.Text = ""
+                txtChangePartNo.Text = ""
+                txtChangeQty.Text = ""
 
-                txtChangPartNo.Enabled = False
-                txtChangQty.Enabled = False
+                txtChangePartNo.Enabled = False
+                txtChangeQty.Enabled = False
             Else
-                txtChangPartNo.Text = u_treeData.PartNo
-                txtChangQty.Text = u_treeData.StockQty
+                txtChangePartNo.Text = u_treeData.PartNo
+                txtChangeQty.Text = u_treeData.StockQty
 
-                txtChangPartNo.Enabled = True
-                txtChangQty.Enabled = True
+                txtChangePartNo.Enabled = True
+                txtChangeQty.Enabled = True
             End If
 
             treeViewList.SelectedNode.BackColor = Color.Yellow
@@ -133,8 +133,8 @@ Public Class frmP04010
     Private Sub S_INIT_FORM()
         Try
             treeViewList.Nodes.Clear()
-            txtChangPartNo.Text = ""
-            txtChangQty.Text = ""
+            txtChangePartNo.Text = ""
+            txtChangeQty.Text = ""
 
             '****************************************************
             ' Locate Conbo
@@ -194,8 +194,8 @@ Public Class frmP04010
             Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
 
             treeViewList.Nodes.Clear()
-            txtChangPartNo.Text = ""
-            txtChangQty.Text = ""
+            txtChangePartNo.Text = ""
+            txtChangeQty.Text = ""
 
             Dim si_Company As String = ""
             Dim si_WareHouse As String = ""
@@ -385,17 +385,17 @@ Public Class frmP04010
             If treeViewList.SelectedNode Is Nothing Then
                 Exit Sub
             End If
-            If txtChangPartNo.Text.Trim.Length = 0 Then
+            If txtChangePartNo.Text.Trim.Length = 0 Then
                 clsMessageBox.ErrorMsg("Please enter the Part Number", "")
                 Exit Sub
             End If
-            If txtChangQty.Text.Trim.Length = 0 Then
+            If txtChangeQty.Text.Trim.Length = 0 Then
                 clsMessageBox.ErrorMsg("Please enter the quantity.", "")
                 Exit Sub
             End If
             ' IsNumeric also accepts signs and decimals such as "-5" or "1.5". The text is sent
             ' unchanged.
-            If IsNumeric(txtChangQty.Text.Trim) = False Then
+            If IsNumeric(txtChangeQty.Text.Trim) = False Then
                 clsMessageBox.ErrorMsg("Only numbers can be input.", "")
                 Exit Sub
             End If
@@ -430,8 +430,8 @@ Public Class frmP04010
             i_StockQty = u_treeData.StockQty.ToUpper.PadRight(40, " ")
 
             ' New values are trimmed and upper-cased to match how stored values are sent.
-            i_PartNoNew = txtChangPartNo.Text.Trim.ToUpper.PadRight(40, " ")
-            i_StockQtyNew = txtChangQty.Text.Trim.ToUpper.PadRight(40, " ")
+            i_PartNoNew = txtChangePartNo.Text.Trim.ToUpper.PadRight(40, " ")
+            i_StockQtyNew = txtChangeQty.Text.Trim.ToUpper.PadRight(40, " ")
 
             ' Nine 40-character fields, 360 characters, in the order the procedure reads them. Old
             ' values come first, then the new part number and quantity.

@@ -62,7 +62,7 @@ Public Class frmP05010
             ' entry. For a carton it carries the first row's PartNo and StockQty.
             oDataS = CType(treeViewList.SelectedNode.Tag, treeViewData)
             ' Sends the hidden cboType value as MG_Gbn, not the node's own MG_Gbn.
-            Call S_DefactHold(oDataS.Location, oDataS.OccurDt, oDataS.CartonBox, oDataS.PartNo, oDataS.StockQty, Me.cboType.Text)
+            Call S_DefectHold(oDataS.Location, oDataS.OccurDt, oDataS.CartonBox, oDataS.PartNo, oDataS.StockQty, Me.cboType.Text)
 
         Catch oExcept As Exception
         End Try
@@ -82,7 +82,7 @@ Public Class frmP05010
 
         ' Unlike Hold, the release sends the MG_Gbn stored on the node.
         oDataS = CType(treeViewList.SelectedNode.Tag, treeViewData)
-        Call S_DefactDelete(oDataS.Location, oDataS.OccurDt, oDataS.CartonBox, oDataS.PartNo, oDataS.StockQty, oDataS.MG_Gbn)
+        Call S_DefectDelete(oDataS.Location, oDataS.OccurDt, oDataS.CartonBox, oDataS.PartNo, oDataS.StockQty, oDataS.MG_Gbn)
     End Sub
 
     ''' <summary>
@@ -192,7 +192,7 @@ Public Class frmP05010
                 End If
             End If
             ' A scan has no receiving date, so the date field is sent as blanks.
-            Call S_DefactHold(cboLocation.SelectedValue.ToString, "", strCarton, strPartNo, strQty, Me.cboType.Text)
+            Call S_DefectHold(cboLocation.SelectedValue.ToString, "", strCarton, strPartNo, strQty, Me.cboType.Text)
         Catch oExcept As Exception
             Call clsMessageBox.ErrorMsg(oExcept)
         Finally
@@ -381,10 +381,10 @@ Public Class frmP05010
 
 
     '------------------------------------------------------------------------------
-    ' Procedure : S_DefactHold
+    ' Procedure : S_DefectHold
     ' Purpose   : 불량처리
     '------------------------------------------------------------------------------
-    Private Sub S_DefactHold(ByVal asLocation As String, ByVal asOccur_dt As String, ByVal asCartonbox As String, ByVal asPartNo As String, ByVal asQty As String, ByVal asMG_Gbn As String)
+    Private Sub S_DefectHold(ByVal asLocation As String, ByVal asOccur_dt As String, ByVal asCartonbox As String, ByVal asPartNo As String, ByVal asQty As String, ByVal asMG_Gbn As String)
         '리턴값을 받기위한 객체 생성
         Dim vParam As New ArrayList
         Dim vValue As New ArrayList
@@ -464,10 +464,10 @@ Public Class frmP05010
     End Sub
 
     '------------------------------------------------------------------------------
-    ' Procedure : S_DefactDelete
+    ' Procedure : S_DefectDelete
     ' Purpose   : 불량해제
     '------------------------------------------------------------------------------
-    Private Sub S_DefactDelete(ByVal asLocation As String, ByVal asOccur_dt As String, ByVal asCartonbox As String, ByVal asPartNo As String, ByVal asQty As String, ByVal asMG_Gbn As String)
+    Private Sub S_DefectDelete(ByVal asLocation As String, ByVal asOccur_dt As String, ByVal asCartonbox As String, ByVal asPartNo As String, ByVal asQty As String, ByVal asMG_Gbn As String)
         '리턴값을 받기위한 객체 생성
         Dim vParam As New ArrayList
         Dim vValue As New ArrayList

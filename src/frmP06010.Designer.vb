@@ -35,9 +35,9 @@ Partial Class frmP06010
         Me.txtQty = New System.Windows.Forms.TextBox
         Me.lblQty = New System.Windows.Forms.Label
         Me.lblPart = New System.Windows.Forms.Label
-        Me.txtCaton = New System.Windows.Forms.TextBox
+        Me.txtCarton = New System.Windows.Forms.TextBox
         Me.PictureBox2 = New System.Windows.Forms.PictureBox
-        Me.btnConform = New System.Windows.Forms.Button
+        Me.btnConfirm = New System.Windows.Forms.Button
         Me.Panel3 = New System.Windows.Forms.Panel
         Me.lblMsg = New System.Windows.Forms.Label
         Me.pnlMain = New System.Windows.Forms.Panel
@@ -68,7 +68,7 @@ Partial Class frmP06010
         Me.pnlSub.Controls.Add(Me.txtQty)
         Me.pnlSub.Controls.Add(Me.lblQty)
         Me.pnlSub.Controls.Add(Me.lblPart)
-        Me.pnlSub.Controls.Add(Me.txtCaton)
+        Me.pnlSub.Controls.Add(Me.txtCarton)
         Me.pnlSub.Controls.Add(Me.PictureBox2)
         Me.pnlSub.Location = New System.Drawing.Point(247, 81)
         Me.pnlSub.Name = "pnlSub"
@@ -143,13 +143,13 @@ Partial Class frmP06010
         Me.lblPart.Size = New System.Drawing.Size(60, 19)
         Me.lblPart.Text = "Part No"
         '
-        'txtCaton
+        'txtCarton
         '
-        Me.txtCaton.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(128, Byte), Integer))
-        Me.txtCaton.Location = New System.Drawing.Point(51, 33)
-        Me.txtCaton.Name = "txtCaton"
-        Me.txtCaton.Size = New System.Drawing.Size(162, 21)
-        Me.txtCaton.TabIndex = 7
+        Me.txtCarton.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(128, Byte), Integer))
+        Me.txtCarton.Location = New System.Drawing.Point(51, 33)
+        Me.txtCarton.Name = "txtCarton"
+        Me.txtCarton.Size = New System.Drawing.Size(162, 21)
+        Me.txtCarton.TabIndex = 7
         '
         'PictureBox2
         '
@@ -160,14 +160,14 @@ Partial Class frmP06010
         Me.PictureBox2.Size = New System.Drawing.Size(221, 117)
         Me.PictureBox2.SizeMode = System.Windows.Forms.PictureBoxSizeMode.StretchImage
         '
-        'btnConform
+        'btnConfirm
         '
-        Me.btnConform.BackColor = System.Drawing.Color.SteelBlue
-        Me.btnConform.Location = New System.Drawing.Point(67, 238)
-        Me.btnConform.Name = "btnConform"
-        Me.btnConform.Size = New System.Drawing.Size(62, 22)
-        Me.btnConform.TabIndex = 16
-        Me.btnConform.Text = "Confirm"
+        Me.btnConfirm.BackColor = System.Drawing.Color.SteelBlue
+        Me.btnConfirm.Location = New System.Drawing.Point(67, 238)
+        Me.btnConfirm.Name = "btnConfirm"
+        Me.btnConfirm.Size = New System.Drawing.Size(62, 22)
+        Me.btnConfirm.TabIndex = 16
+        Me.btnConfirm.Text = "Confirm"
         '
         'Panel3
         '
@@ -191,7 +191,7 @@ Partial Class frmP06010
         Me.pnlMain.Controls.Add(Me.btnDelete)
         Me.pnlMain.Controls.Add(Me.cboLocation)
         Me.pnlMain.Controls.Add(Me.Label4)
-        Me.pnlMain.Controls.Add(Me.btnConform)
+        Me.pnlMain.Controls.Add(Me.btnConfirm)
         Me.pnlMain.Controls.Add(Me.btnSearch)
         Me.pnlMain.Controls.Add(Me.cboType)
         Me.pnlMain.Controls.Add(Me.Panel3)
@@ -323,10 +323,10 @@ Partial Class frmP06010
     End Sub
     Friend WithEvents pnlSub As System.Windows.Forms.Panel
     Friend WithEvents btnClose As System.Windows.Forms.Button
-    Friend WithEvents btnConform As System.Windows.Forms.Button
+    Friend WithEvents btnConfirm As System.Windows.Forms.Button
     Friend WithEvents txtQty As System.Windows.Forms.TextBox
     Friend WithEvents lblQty As System.Windows.Forms.Label
-    Friend WithEvents txtCaton As System.Windows.Forms.TextBox
+    Friend WithEvents txtCarton As System.Windows.Forms.TextBox
     Friend WithEvents lblPart As System.Windows.Forms.Label
     Friend WithEvents Panel3 As System.Windows.Forms.Panel
     Friend WithEvents pnlMain As System.Windows.Forms.Panel

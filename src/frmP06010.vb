@@ -64,14 +64,14 @@ Public Class frmP06010
         pnlMain.Enabled = False
         cboPartNo.SelectedIndex = -1
         cboPartNo.Text = ""
-        txtCaton.Text = ""
+        txtCarton.Text = ""
         txtQty.Text = ""
 
         lblPart.Visible = True
         cboPartNo.Visible = True
         lblQty.Visible = True
         txtQty.Visible = True
-        txtCaton.Visible = False
+        txtCarton.Visible = False
 
         ' Centres the panel. The divisions give Doubles that are rounded to Integer. With the
         ' designer sizes, x = 235.5 - 110.5 = 125 and y = 135 - 58.5 = 76.5, which rounds to 76.
@@ -87,7 +87,7 @@ Public Class frmP06010
 
         If chkCarton.Checked = True Then
 
-            If txtCaton.Text.Trim.Length = 0 Then
+            If txtCarton.Text.Trim.Length = 0 Then
                 ErrorMsg("Enter barcode of cartonbox.", "")
                 Exit Sub
             End If
@@ -100,7 +100,7 @@ Public Class frmP06010
             ' as manual.
             If F_SilsaAdd(cboLocation.SelectedValue.ToString, _
                             dtpActDate.Value.ToString("yyyyMMdd"), "", _
-                            txtCaton.Text.Trim, cboType.Text, "", "", "", _
+                            txtCarton.Text.Trim, cboType.Text, "", "", "", _
                             True) = True Then
 
                 InfoMsg("Completed.")
@@ -175,7 +175,7 @@ Public Class frmP06010
 
 
     End Sub
-    Private Sub btnConform_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnConform.Click
+    Private Sub btnConfirm_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnConfirm.Click
         Dim loData As treeViewData
         Try
             Windows.Forms.Cursor.Current = Cursors.WaitCursor
@@ -246,13 +246,13 @@ Public Class frmP06010
     Private Sub dtpActDate_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtpActDate.ValueChanged
         treeViewList.Nodes.Clear()
     End Sub
-    Private Sub txtCaton_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtCaton.TextChanged
+    Private Sub txtCarton_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtCarton.TextChanged
         Dim iSelectionStart As Integer
-        iSelectionStart = txtCaton.SelectionStart
+        iSelectionStart = txtCarton.SelectionStart
         ' Assigning Text moves the caret, so the saved position is restored so typing can continue
         ' mid-string.
-        txtCaton.Text = txtCaton.Text.ToUpper
-        txtCaton.Select(iSelectionStart, 0)
+        txtCarton.Text = txtCarton.Text.ToUpper
+        txtCarton.Select(iSelectionStart, 0)
     End Sub
     Private Sub chkCarton_CheckStateChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkCarton.CheckStateChanged
         If chkCarton.Checked = True Then
@@ -264,27 +264,27 @@ Public Class frmP06010
             ' Carton mode widens the carton box to span the label area. The other branch puts it
             ' back where the part number box sits. Both use designer pixel values passed through
             ' GetDpiRatio.
-            txtCaton.Location = New Point(GetDpiRatio(7), GetDpiRatio(33))
-            txtCaton.Width = GetDpiRatio(206)
+            txtCarton.Location = New Point(GetDpiRatio(7), GetDpiRatio(33))
+            txtCarton.Width = GetDpiRatio(206)
 
-            txtCaton.Visible = True
+            txtCarton.Visible = True
         Else
             lblPart.Visible = True
             cboPartNo.Visible = True
             lblQty.Visible = True
             txtQty.Visible = True
-            txtCaton.Visible = False
+            txtCarton.Visible = False
 
-            txtCaton.Location = New Point(GetDpiRatio(51), GetDpiRatio(33))
-            txtCaton.Width = GetDpiRatio(162)
+            txtCarton.Location = New Point(GetDpiRatio(51), GetDpiRatio(33))
+            txtCarton.Width = GetDpiRatio(162)
 
         End If
         ' Switching mode discards anything already entered in either mode.
         cboPartNo.SelectedIndex = -1
-        txtCaton.Text = ""
+        txtCarton.Text = ""
         txtQty.Text = ""
 
-        txtCaton.Focus()
+        txtCarton.Focus()
     End Sub
     Private Sub treeViewList_AfterSelect(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles treeViewList.AfterSelect
         ' Child rows cannot stay selected. Selection jumps to the carton root, so Delete and
@@ -308,7 +308,7 @@ Public Class frmP06010
         cboPartNo.Text = cboPartNo.Text.ToUpper
         cboPartNo.Select(iSelectionStart, 0)
     End Sub
-    Private Sub txtCaton_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtCaton.KeyDown
+    Private Sub txtCarton_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtCarton.KeyDown
         If e.KeyCode = Windows.Forms.Keys.Enter Then
             btnSave_Click(Nothing, Nothing)
         End If
@@ -403,7 +403,7 @@ Public Class frmP06010
                     ' Otherwise the first scan fills an empty part number and moves focus to
                     ' quantity, and later scans are read as quantities.
                     If chkCarton.Checked Then
-                        txtCaton.Text = ScanData.Trim
+                        txtCarton.Text = ScanData.Trim
                     ElseIf cboPartNo.Text.Trim = "" Then
                         cboPartNo.Text = ScanData.Trim
                         txtQty.Focus()

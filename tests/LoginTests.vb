@@ -60,7 +60,7 @@ Public Class LoginTests
         Dim main As frmMain = MainMenu()
         Dim buttons As New Dictionary(Of String, Type) From {
             {"btnReceipt", GetType(frmP01000)}, {"btnIssue", GetType(frmP02000)}, {"btnLocationMove", GetType(frmP03010)},
-            {"btnDefact", GetType(frmP05010)}, {"btnInventory", GetType(frmP06010)}}
+            {"btnDefect", GetType(frmP05010)}, {"btnInventory", GetType(frmP06010)}}
         For Each button In buttons
             Dim menu As frmMainMenu = Screen(Of frmMainMenu)(main)
             Boxes(Sub() CType(menu.Controls(button.Key), Button).PerformClick())

@@ -139,7 +139,7 @@ Public Class ReceiptTests
             receipt.btnAdd.PerformClick()
             receipt.chkCarton.CheckState = CheckState.Checked
             Scan("3021560020100607-008019")
-            Assert.Equal("3021560020100607-008019", receipt.txtCaton.Text)
+            Assert.Equal("3021560020100607-008019", receipt.txtCarton.Text)
             Assert.Equal({"Would you like to save?", "Completed."}, Boxes(Sub() receipt.btnSave.PerformClick()))
             receipt.treeViewList.SelectedNode = receipt.treeViewList.Nodes.Cast(Of TreeNode).Last()
             Dim deleted As List(Of String) = Boxes(Sub() receipt.btnDelete.PerformClick())

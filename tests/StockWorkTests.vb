@@ -61,8 +61,8 @@ Public Class StockWorkTests
             Dim change As frmP04010 = Screen(Of frmP04010)(main)
             Scan("A001")
             change.treeViewList.SelectedNode = change.treeViewList.Nodes(1)
-            change.txtChangPartNo.Text = "PN1003"
-            change.txtChangQty.Text = "45"
+            change.txtChangePartNo.Text = "PN1003"
+            change.txtChangeQty.Text = "45"
             Assert.Equal("Completed.", Boxes(Sub() change.btnChange.PerformClick()).Last())
             Assert.Equal({"[01-12-26|000100] PN1001", "[01-12-26|000045] PN1003"}, Texts(change.treeViewList))
             change.treeViewList.SelectedNode = change.treeViewList.Nodes(0)
@@ -74,7 +74,7 @@ Public Class StockWorkTests
     <Fact>
     Public Sub DefectHoldHoldsAndReleasesStockThatIssuesThenCannotTake()
         Using main As frmMain = MainMenu()
-            Screen(Of frmMainMenu)(main).btnDefact.PerformClick()
+            Screen(Of frmMainMenu)(main).btnDefect.PerformClick()
             Dim hold As frmP05010 = Screen(Of frmP05010)(main)
             Scan("A001")
             hold.treeViewList.SelectedNode = hold.treeViewList.Nodes(0)
@@ -110,10 +110,10 @@ Public Class StockWorkTests
             Assert.Equal("[Y] [N|000090] PN1001", count.treeViewList.Nodes(0).Text)
             Assert.Equal(Color.Blue, count.treeViewList.Nodes(0).ForeColor)
             count.treeViewList.SelectedNode = count.treeViewList.Nodes(1)
-            Assert.Equal({"Would you like to confirm?"}, Boxes(Sub() count.btnConform.PerformClick()))
+            Assert.Equal({"Would you like to confirm?"}, Boxes(Sub() count.btnConfirm.PerformClick()))
             Assert.Equal("[Y] [N|000050] PN1002", count.treeViewList.Nodes(1).Text)
             count.treeViewList.SelectedNode = count.treeViewList.Nodes(1)
-            Assert.Equal("This item is already confirm.", Boxes(Sub() count.btnConform.PerformClick()).Last())
+            Assert.Equal("This item is already confirm.", Boxes(Sub() count.btnConfirm.PerformClick()).Last())
 
             Assert.Equal({"Part PN2001 is not in stock at A001. Register anyway?"}, Scan("PN200100000005", DialogResult.No))
             Assert.Equal(2, count.treeViewList.Nodes.Count)
@@ -139,7 +139,7 @@ Public Class StockWorkTests
             count.btnManual.PerformClick()
             count.chkCarton.CheckState = CheckState.Checked
             Scan("3021560020100607-008019")
-            Assert.Equal("3021560020100607-008019", count.txtCaton.Text)
+            Assert.Equal("3021560020100607-008019", count.txtCarton.Text)
             Assert.Equal({"Would you like to save?", "This item is already counted at A003."}, Boxes(Sub() count.btnSave.PerformClick()))
         End Using
     End Sub

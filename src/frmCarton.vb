@@ -4,7 +4,7 @@ Imports GALSAVIA.modVariable
 
 Public Class frmCarton
 
-#Region "Initail Method"
+#Region "Initial Method"
     Public Sub New()
         MyBase.New()
 
@@ -47,16 +47,16 @@ Public Class frmCarton
         S_CartonSelect(txtCartonbox.Text.Trim)
     End Sub
     Private Sub btnDisassem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDisassem.Click
-        S_Disassemlbe()
+        S_Disassemble()
     End Sub
 
     Private Sub txtCartonbox_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtCartonbox.TextChanged
-        Dim btxtcase_Selec As Integer
+        Dim iSelectionStart As Integer
         ' Replacing Text moves the caret, so its position is saved and restored. Otherwise typing
         ' would jump to the start.
-        btxtcase_Selec = txtCartonbox.SelectionStart
+        iSelectionStart = txtCartonbox.SelectionStart
         txtCartonbox.Text = txtCartonbox.Text.ToUpper
-        txtCartonbox.Select(btxtcase_Selec, 0)
+        txtCartonbox.Select(iSelectionStart, 0)
     End Sub
 
 #End Region
@@ -159,7 +159,7 @@ Public Class frmCarton
         End Try
     End Sub
 
-    Private Sub S_Disassemlbe()
+    Private Sub S_Disassemble()
         Dim asProcName As String
         Dim alParameters As New ArrayList
         Dim alParameterVals As New ArrayList

@@ -46,7 +46,7 @@ Partial Public Class frmEmptyLoc
     End Sub
 
     Public Sub S_EmptyLoc()
-        Dim pColum As New ArrayList
+        Dim pColumn As New ArrayList
 
         ' value 
         Dim pValue As New ArrayList
@@ -66,7 +66,7 @@ Partial Public Class frmEmptyLoc
 
             Dim vstrCOMPANY As String = ""
             Dim vstrWarehouse As String = ""
-            Dim vintStatus As String = ""
+            Dim vstrStatus As String = ""
 
             Dim vstrMsg As String = ""
 
@@ -76,21 +76,21 @@ Partial Public Class frmEmptyLoc
             ' The selected index, not the item text, is sent: index 0 ("Empty") sends "0" and
             ' indexes 1 to 4 match their box counts, so reordering the list items changes what is
             ' searched.
-            vintStatus = cboQty.SelectedIndex.ToString().Trim().ToUpper().PadRight(40, " "c)
+            vstrStatus = cboQty.SelectedIndex.ToString().Trim().ToUpper().PadRight(40, " "c)
             ' Fixed-width record of three 40-character fields, 120 characters in all; company
             ' "abc" becomes "ABC" plus 37 spaces.
-            strDATA = vstrCOMPANY & vstrWarehouse & vintStatus
+            strDATA = vstrCOMPANY & vstrWarehouse & vstrStatus
 
             '''''''''''
             vstrProcessName = "[dbo].[SP_P07030]"
             ''''''''''''''''''''''''''''''''''''''''''''''
-            pColum.Add("@IN_TYPE")
+            pColumn.Add("@IN_TYPE")
             ' Names here and values below are paired by position, so both lists must keep the same
             ' order.
-            pColum.Add("@IN_LANGUAGE")
-            pColum.Add("@iN_IP")
-            pColum.Add("@IN_USERID")
-            pColum.Add("@IN_DATA")
+            pColumn.Add("@IN_LANGUAGE")
+            pColumn.Add("@iN_IP")
+            pColumn.Add("@IN_USERID")
+            pColumn.Add("@IN_DATA")
 
             ''''''''''
             '   value 
@@ -101,7 +101,7 @@ Partial Public Class frmEmptyLoc
             pValue.Add(strDATA)
 
 
-            extResult = modVariable.WebClient.StoredProcedure(vstrProcessName, pColum, pValue)
+            extResult = modVariable.WebClient.StoredProcedure(vstrProcessName, pColumn, pValue)
 
             ''''''''''''''''''''''''''''
             ' save DataTable to array
@@ -131,7 +131,7 @@ Partial Public Class frmEmptyLoc
             Dim root1 As System.Windows.Forms.TreeNode
             For i = 0 To dt.Rows.Count - 1
 
-                strNode = "" & ((dt.Rows(i))("LOCATION")).ToString.Trim & " [" & ((dt.Rows(i))("BOXQTY")).ToString.Trim & "]"
+                strNode = dt.Rows(i)("LOCATION").ToString.Trim & " [" & dt.Rows(i)("BOXQTY").ToString.Trim & "]"
                 root1 = New System.Windows.Forms.TreeNode(strNode)
                 treeViewList.Nodes.Add(root1)
 

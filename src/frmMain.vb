@@ -62,9 +62,9 @@ Public Class frmMain
     End Sub
 
     Private Sub mnuSubEmpt_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuSubEmpt.Click
-        Dim ctlAsset As New frmEmptyLoc
-        ctlAsset.ShowDialog()
-        ctlAsset.Dispose()
+        Dim ctlEmptyLoc As New frmEmptyLoc
+        ctlEmptyLoc.ShowDialog()
+        ctlEmptyLoc.Dispose()
     End Sub
 
 #Region "Barcode Reader"

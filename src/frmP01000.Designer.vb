@@ -26,7 +26,7 @@ Partial Class frmP01000
         Me.btnWarehouse = New System.Windows.Forms.Button
         Me.btnReSales = New System.Windows.Forms.Button
         Me.btnMaterials = New System.Windows.Forms.Button
-        Me.ISSUE = New System.Windows.Forms.Label
+        Me.RECEIPT = New System.Windows.Forms.Label
         Me.Panel1 = New System.Windows.Forms.Panel
         Me.btnExternal = New System.Windows.Forms.Button
         Me.Panel1.SuspendLayout()
@@ -101,19 +101,19 @@ Partial Class frmP01000
         Me.btnMaterials.TabStop = False
         Me.btnMaterials.Text = "Materials"
         '
-        'ISSUE
+        'RECEIPT
         '
-        Me.ISSUE.Font = New System.Drawing.Font("Tahoma", 14.0!, System.Drawing.FontStyle.Bold)
-        Me.ISSUE.Location = New System.Drawing.Point(55, 3)
-        Me.ISSUE.Name = "ISSUE"
-        Me.ISSUE.Size = New System.Drawing.Size(110, 25)
-        Me.ISSUE.Text = "Receipt"
-        Me.ISSUE.TextAlign = System.Drawing.ContentAlignment.TopCenter
+        Me.RECEIPT.Font = New System.Drawing.Font("Tahoma", 14.0!, System.Drawing.FontStyle.Bold)
+        Me.RECEIPT.Location = New System.Drawing.Point(55, 3)
+        Me.RECEIPT.Name = "RECEIPT"
+        Me.RECEIPT.Size = New System.Drawing.Size(110, 25)
+        Me.RECEIPT.Text = "Receipt"
+        Me.RECEIPT.TextAlign = System.Drawing.ContentAlignment.TopCenter
         '
         'Panel1
         '
         Me.Panel1.BackColor = System.Drawing.Color.Gold
-        Me.Panel1.Controls.Add(Me.ISSUE)
+        Me.Panel1.Controls.Add(Me.RECEIPT)
         Me.Panel1.Location = New System.Drawing.Point(4, 3)
         Me.Panel1.Name = "Panel1"
         Me.Panel1.Size = New System.Drawing.Size(232, 30)
@@ -155,7 +155,7 @@ Partial Class frmP01000
     Friend WithEvents btnWarehouse As System.Windows.Forms.Button
     Friend WithEvents btnReSales As System.Windows.Forms.Button
     Friend WithEvents btnMaterials As System.Windows.Forms.Button
-    Friend WithEvents ISSUE As System.Windows.Forms.Label
+    Friend WithEvents RECEIPT As System.Windows.Forms.Label
     Friend WithEvents Panel1 As System.Windows.Forms.Panel
     Friend WithEvents btnExternal As System.Windows.Forms.Button
 

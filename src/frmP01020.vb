@@ -37,12 +37,12 @@ Public Class frmP01020
     ''' row under it. Being a Structure, it is copied when read from Tag, so any change must be
     ''' assigned back to Tag.
     ''' </summary>
-    Private Structure treeViwData
+    Private Structure treeViewData
         Dim NodeType As String
         Dim PartNo As String
         Dim InvQty As String
         Dim InTotQty As String
-        Dim Loction As String
+        Dim Location As String
         Dim Qty As String
         Dim OccurDate As String
         Dim MG_Gbn As String
@@ -76,8 +76,8 @@ Public Class frmP01020
                 Call clsMessageBox.ErrorMsg("Select the Item", "") : Exit Sub
             End If
 
-            Dim TvData As New treeViwData
-            TvData = CType(treeViewList.SelectedNode.Tag, treeViwData)
+            Dim TvData As New treeViewData
+            TvData = CType(treeViewList.SelectedNode.Tag, treeViewData)
 
             ' Only location rows can be changed. Carton rows and "----" rows are refused below.
             If TvData.NodeType <> "SUB" Then
@@ -88,7 +88,7 @@ Public Class frmP01020
                 Call clsMessageBox.ErrorMsg("This Part Number is included in the carton. Can not change.", "") : Exit Sub
             End If
 
-            If TvData.Loction = "----" Then
+            If TvData.Location = "----" Then
                 Call clsMessageBox.ErrorMsg("Can not change.", "") : Exit Sub
             End If
 
@@ -145,7 +145,7 @@ Public Class frmP01020
 
             ' Part and location nodes both carry PartNo, so either selection prefills the part.
             If Not treeViewList.SelectedNode Is Nothing Then
-                txtPartNo.Text = CType(treeViewList.SelectedNode.Tag, treeViwData).PartNo
+                txtPartNo.Text = CType(treeViewList.SelectedNode.Tag, treeViewData).PartNo
                 txtQty.Focus()
             Else
                 txtPartNo.Text = ""
@@ -250,7 +250,7 @@ Public Class frmP01020
 
     Private Sub chkCarton_CheckStateChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkCarton.CheckStateChanged
 
-        Dim TvData As New treeViwData
+        Dim TvData As New treeViewData
 
         If chkCarton.Checked = True Then
             lblPart.Visible = False
@@ -270,7 +270,7 @@ Public Class frmP01020
             txtPartNo.Location = New Point(GetDpiRatio(61), GetDpiRatio(34))
             txtPartNo.Width = GetDpiRatio(145)
 
-            TvData = CType(Me.pnlSub.Tag, treeViwData)
+            TvData = CType(Me.pnlSub.Tag, treeViewData)
             txtPartNo.Text = TvData.PartNo
             ' Only a manual receipt takes a part number; a change keeps the row's.
             txtPartNo.Enabled = (lblState.Text = "Manual receipt")
@@ -466,14 +466,14 @@ Public Class frmP01020
         Try
             Cursor.Current = Cursors.WaitCursor
 
-            Dim lsNodkey As String = "", lsNode As String = ""
+            Dim lsNodeKey As String = "", lsNode As String = ""
 
             If asInvoiceNo.Trim.Length = 0 Then
                 Call clsMessageBox.ErrorMsg("Enter the invoice No.", "") : Exit Sub
             End If
 
             Dim Data As New DataTable
-            Dim nList As treeViwData
+            Dim nList As treeViewData
             Dim i, k, iSelectIndex, jSelectIndex As Integer
 
             Data = F_InvoiceList(asInvoiceNo.Trim)
@@ -483,13 +483,13 @@ Public Class frmP01020
             Dim vName1 As String = ""
             Dim vTrees As TreeNode
             Dim vSubTree As TreeNode
-            Dim vApdPartNo As treeViwData
+            Dim vApdPartNo As treeViewData
             iSelectIndex = -1
             jSelectIndex = -1
 
             With Data
                 For i = 0 To Data.Rows.Count - 1
-                    nList = New treeViwData
+                    nList = New treeViewData
 
                     nList.NodeType = "ROOT"
                     nList.PartNo = .Rows(i).Item("MPART_NO").ToString.Trim
@@ -503,9 +503,9 @@ Public Class frmP01020
                         vName1 = (nList.PartNo & nList.MG_Gbn)
                         ' Received quantity comes first, then invoice quantity. IN_QTY 100 and
                         ' INV_QTY 1000 give "[000100/001000] partno".
-                        lsNodkey = "[" & nList.InTotQty.ToString.PadLeft(6, "0") & "/" & nList.InvQty.ToString.PadLeft(6, "0") & "] " & nList.PartNo
+                        lsNodeKey = "[" & nList.InTotQty.ToString.PadLeft(6, "0") & "/" & nList.InvQty.ToString.PadLeft(6, "0") & "] " & nList.PartNo
 
-                        vTrees = New TreeNode(lsNodkey)
+                        vTrees = New TreeNode(lsNodeKey)
                         vTrees.Tag = nList
 
                         ' The quantities are compared as text, not as numbers.
@@ -514,7 +514,7 @@ Public Class frmP01020
                         End If
 
                         For k = i To Data.Rows.Count - 1
-                            vApdPartNo = New treeViwData
+                            vApdPartNo = New treeViewData
 
                             If vName1 <> .Rows(k).Item("MPART_NO").ToString.Trim & .Rows(k).Item("MGGBN").ToString.Trim OrElse _
                                         .Rows(k).Item("LOCATION").ToString.Trim = "" Then
@@ -523,7 +523,7 @@ Public Class frmP01020
 
                             vApdPartNo.NodeType = "SUB"
                             vApdPartNo.OccurDate = .Rows(k).Item("OCCUR_DT").ToString
-                            vApdPartNo.Loction = .Rows(k).Item("LOCATION").ToString.Trim
+                            vApdPartNo.Location = .Rows(k).Item("LOCATION").ToString.Trim
                             vApdPartNo.PartNo = .Rows(k).Item("MPART_NO").ToString.Trim
                             vApdPartNo.Qty = .Rows(k).Item("Qty").ToString.Trim
                             vApdPartNo.MG_Gbn = .Rows(k).Item("MGGBN").ToString.Trim
@@ -531,9 +531,9 @@ Public Class frmP01020
                             vApdPartNo.Cartonbox = .Rows(k).Item("CARTONBOX").ToString.Trim
 
                             If vApdPartNo.Bar_Gbn = "C" Then
-                                lsNode = "[" & vApdPartNo.Qty.ToString.PadLeft(6, "0") & "] " & vApdPartNo.Loction & "  (" & vApdPartNo.Cartonbox & ")"
+                                lsNode = "[" & vApdPartNo.Qty.ToString.PadLeft(6, "0") & "] " & vApdPartNo.Location & "  (" & vApdPartNo.Cartonbox & ")"
                             Else
-                                lsNode = "[" & vApdPartNo.Qty.ToString.PadLeft(6, "0") & "] " & vApdPartNo.Loction
+                                lsNode = "[" & vApdPartNo.Qty.ToString.PadLeft(6, "0") & "] " & vApdPartNo.Location
                             End If
 
 
@@ -541,7 +541,7 @@ Public Class frmP01020
 
                             If vApdPartNo.Bar_Gbn = "C" Then vSubTree.ForeColor = Color.Brown
 
-                            If vApdPartNo.Loction = "----" Then vSubTree.ForeColor = Color.Red
+                            If vApdPartNo.Location = "----" Then vSubTree.ForeColor = Color.Red
 
                             vSubTree.Tag = vApdPartNo
                             vTrees.Nodes.Add(vSubTree)
@@ -690,15 +690,15 @@ Public Class frmP01020
 
             If treeViewList.Nodes.Count = 0 Then Exit Sub
 
-            Dim TmpData As treeViwData = treeViewList.SelectedNode.Tag
+            Dim TmpData As treeViewData = treeViewList.SelectedNode.Tag
             If TmpData.NodeType <> "SUB" Then
                 Call clsMessageBox.ErrorMsg("Select the Part Number", "") : Exit Sub
             End If
 
-            Dim TvData As New treeViwData
-            TvData = CType(treeViewList.SelectedNode.Tag, treeViwData)
+            Dim TvData As New treeViewData
+            TvData = CType(treeViewList.SelectedNode.Tag, treeViewData)
 
-            If TvData.Loction = "----" Then
+            If TvData.Location = "----" Then
                 Call clsMessageBox.ErrorMsg("Can not delete.", "") : Exit Sub
             End If
 
@@ -707,7 +707,7 @@ Public Class frmP01020
             Else
                 If clsMessageBox.QuestionMsg("PartNo. : " & TvData.PartNo & vbNewLine _
                                             & "Qty     : " & TvData.Qty & vbNewLine _
-                                            & "Location: " & TvData.Loction & vbNewLine _
+                                            & "Location: " & TvData.Location & vbNewLine _
                                             & "Would you like to delete?") <> DialogResult.Yes Then Exit Sub
             End If
 
@@ -724,7 +724,7 @@ Public Class frmP01020
 
             ls_comp = G_COMPANY.ToUpper.PadRight(40, " ")
             ls_ware = G_WAREHOUSE.ToUpper.PadRight(40, " ")
-            ls_loca = TvData.Loction.ToUpper.PadRight(40, " ")
+            ls_loca = TvData.Location.ToUpper.PadRight(40, " ")
             ls_inv_no = cboInvoice.Text.Trim.ToUpper.PadRight(40, " ")
             ls_occ_dt = TvData.OccurDate.ToUpper.PadRight(40, " ")
             ls_gb = TvData.Cartonbox.ToUpper.PadRight(40, " ")
@@ -788,11 +788,11 @@ Public Class frmP01020
             Cursor.Current = Cursors.WaitCursor
 
             ' The selection cannot have changed since btnChange_Click because pnlMain is disabled.
-            Dim TvData As treeViwData = CType(treeViewList.SelectedNode.Tag, treeViwData)
+            Dim TvData As treeViewData = CType(treeViewList.SelectedNode.Tag, treeViewData)
 
             If clsMessageBox.QuestionMsg("PartNo. : " & TvData.PartNo & vbNewLine _
                                         & "Qty     : " & TvData.Qty & vbNewLine _
-                                        & "Location: " & TvData.Loction & vbNewLine _
+                                        & "Location: " & TvData.Location & vbNewLine _
                                         & "================" & vbNewLine _
                                         & "Change Qty : " & txtQty.Text & vbNewLine _
                                         & "Would you like to change?") <> DialogResult.Yes Then
@@ -814,7 +814,7 @@ Public Class frmP01020
 
             ls_comp = G_COMPANY.ToUpper.PadRight(40, " ")
             ls_ware = G_WAREHOUSE.ToUpper.PadRight(40, " ")
-            ls_loca = TvData.Loction.ToUpper.PadRight(40, " ")
+            ls_loca = TvData.Location.ToUpper.PadRight(40, " ")
             ls_inv_no = cboInvoice.Text.ToUpper.PadRight(40, " ")
             ls_occ_dt = TvData.OccurDate.ToUpper.PadRight(40, " ")
             ls_gb = TvData.Cartonbox.ToUpper.PadRight(40, " ")
@@ -851,7 +851,7 @@ Public Class frmP01020
 
                 TvData.Qty = txtQty.Text
                 ' No carton suffix is needed because carton rows can never be changed.
-                lsTreeText = "[" & TvData.Qty.ToString.PadLeft(6, "0") & "] " & TvData.Loction
+                lsTreeText = "[" & TvData.Qty.ToString.PadLeft(6, "0") & "] " & TvData.Location
                 treeViewList.SelectedNode.Text = lsTreeText
                 ' TvData is a copy, so the updated quantity is stored only by assigning it back to
                 ' Tag.

@@ -5,7 +5,7 @@ Public Class frmP01060
     ''' A carton is a ROOT with CartonBox set, whose children are SUB. Delete tells the two kinds of
     ''' root apart by CartonBox length.
     ''' </summary>
-    Private Structure treeViwData
+    Private Structure treeViewData
         Public NodeType As String      '# ROOT : CartonBox, SUB : PartNo
         Public CartonBox As String
         Public MG_Gbn As String      '# M : Sample Material, G : Genuine Parts
@@ -275,14 +275,14 @@ Public Class frmP01060
         Dim sAry_Para As New ArrayList
         Dim sAry_Value As New ArrayList
         Dim cboPart As ComboBox
-        Dim sProdure As String
+        Dim sProcedure As String
         Dim RtnDs As New PELVAVIO_WebService.clsResultStruct
 
         cboPart = New ComboBox
         Try
             Cursor.Current = Cursors.WaitCursor
 
-            sProdure = "[dbo].[SP_P06010]"
+            sProcedure = "[dbo].[SP_P06010]"
 
             sAry_Para.Add("@IN_TYPE")
             sAry_Para.Add("@IN_LANGUAGE")
@@ -298,7 +298,7 @@ Public Class frmP01060
             sAry_Value.Add(G_COMPANY.ToUpper.PadRight(40, " "c))
 
             'Call procedure function.
-            RtnDs = WebClient.StoredProcedure(sProdure, sAry_Para, sAry_Value)
+            RtnDs = WebClient.StoredProcedure(sProcedure, sAry_Para, sAry_Value)
             If RtnDs.Code <> "E0000" Then
                 clsMessageBox.ErrorMsg(RtnDs.Msg, RtnDs.Code)
                 Exit Sub
@@ -326,7 +326,7 @@ Public Class frmP01060
     Private Function F_CartonSelect(ByVal asCartonBox As String) As DataTable
         Dim sAry_Para As New ArrayList
         Dim sAry_Value As New ArrayList
-        Dim sProdure As String
+        Dim sProcedure As String
         Dim RtnDs As PELVAVIO_WebService.clsResultStruct
 
         RtnDs = New PELVAVIO_WebService.clsResultStruct
@@ -359,7 +359,7 @@ Public Class frmP01060
             '1. To find in the log table
             '======================================================================================================================
             'Procedure
-            sProdure = "[dbo].[SP_P01060]"
+            sProcedure = "[dbo].[SP_P01060]"
 
             'Parameter
             sAry_Para.Add("@IN_TYPE")
@@ -376,7 +376,7 @@ Public Class frmP01060
             sAry_Value.Add(sParam)
 
             'Call procedure function.
-            RtnDs = WebClient.StoredProcedure(sProdure, sAry_Para, sAry_Value)
+            RtnDs = WebClient.StoredProcedure(sProcedure, sAry_Para, sAry_Value)
 
             ' "E0000" is the success code. On any failure an empty table is returned, and
             ' S_TreeViewAdd then adds no carton node.
@@ -411,7 +411,7 @@ Public Class frmP01060
                               ByVal asOccurDt As String)
         Dim sData As String
         Dim tuTreeItem As TreeNode
-        Dim mudtData As treeViwData
+        Dim mudtData As treeViewData
         Dim dt As DataTable
         Dim row As Integer
         Dim sKey As String
@@ -511,7 +511,7 @@ Public Class frmP01060
                                ByVal asPartNo As String, _
                                ByVal asQty As String) As Boolean
 
-        Dim sProdure As String = ""
+        Dim sProcedure As String = ""
         Dim sAry_Para As New ArrayList
         Dim sAry_Value As New ArrayList
         Dim RtnDs As New PELVAVIO_WebService.clsResultStruct
@@ -561,7 +561,7 @@ Public Class frmP01060
             '======================================================================================================================
 
             'Procedure
-            sProdure = "[dbo].[SP_P01060]"
+            sProcedure = "[dbo].[SP_P01060]"
 
             'Parameter
             sAry_Para.Add("@IN_TYPE")
@@ -578,7 +578,7 @@ Public Class frmP01060
             sAry_Value.Add(sParam)
 
             'Call procedure function.
-            RtnDs = WebClient.StoredProcedure(sProdure, sAry_Para, sAry_Value)
+            RtnDs = WebClient.StoredProcedure(sProcedure, sAry_Para, sAry_Value)
 
             If RtnDs.Code = "E0000" Then
                 '2. Stored Display
@@ -632,7 +632,7 @@ Public Class frmP01060
     Private Sub S_InvoiceDelete()
         Dim sAry_Para As New ArrayList
         Dim sAry_Value As New ArrayList
-        Dim sProdure As String
+        Dim sProcedure As String
         Dim RtnDs As New PELVAVIO_WebService.clsResultStruct
 
         Dim sCompany As String
@@ -644,7 +644,7 @@ Public Class frmP01060
         Dim UserID As String
         Dim Location As String
         Dim sParam As String
-        Dim tuData As treeViwData
+        Dim tuData As treeViewData
         Dim sAns As String
 
         Try
@@ -654,7 +654,7 @@ Public Class frmP01060
             ' Nothing and the cast below throws into the Catch.
             If treeViewList.Nodes.Count = 0 Then Exit Sub
             '# Root(Carton Box) 만 삭제
-            tuData = DirectCast(treeViewList.SelectedNode.Tag, treeViwData)
+            tuData = DirectCast(treeViewList.SelectedNode.Tag, treeViewData)
             ' Only roots can be deleted. A part root deletes one entry, and a carton root deletes
             ' the whole carton.
             If tuData.NodeType <> "ROOT" Then
@@ -662,7 +662,7 @@ Public Class frmP01060
                 Exit Sub
             End If
             '# 해당 Node의 Tage 데이터 구함
-            tuData = CType(treeViewList.SelectedNode.Tag, treeViwData)
+            tuData = CType(treeViewList.SelectedNode.Tag, treeViewData)
             If tuData.CartonBox.Length = 0 Then
                 'Parts
                 sAns = "PartNo. : " & tuData.PartNo & vbNewLine & _
@@ -706,7 +706,7 @@ Public Class frmP01060
             sParam = sCompany & sWarehouse & Location & CartonBox & UserID & PartNo & Qty & OccurDt
 
             'Procedure
-            sProdure = "[dbo].[SP_P01060]"
+            sProcedure = "[dbo].[SP_P01060]"
 
             'Parameter
             sAry_Para.Add("@IN_TYPE")
@@ -723,7 +723,7 @@ Public Class frmP01060
             sAry_Value.Add(sParam)
 
             'Call procedure function.
-            RtnDs = WebClient.StoredProcedure(sProdure, sAry_Para, sAry_Value)
+            RtnDs = WebClient.StoredProcedure(sProcedure, sAry_Para, sAry_Value)
 
             If RtnDs.Code = "E0000" Then
                 'Delete Scan Data

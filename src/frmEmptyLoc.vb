@@ -68,7 +68,6 @@ Partial Public Class frmEmptyLoc
             Dim vstrWarehouse As String = ""
             Dim vstrStatus As String = ""
 
-            Dim vstrMsg As String = ""
 
 
             vstrCOMPANY = modVariable.G_COMPANY.ToUpper().PadRight(40, " "c)

@@ -1,4 +1,3 @@
-Imports System.Data.SqlClient
 Public Class frmLogin
     '-------------------------------------------------------------------------------------------------------------
     ' 함수명	:frmLogin
@@ -149,9 +148,6 @@ Public Class frmLogin
         Try
             Cursor.Current = Cursors.WaitCursor
 
-            Dim USER_ID = txtUserId.Text.ToUpper.PadRight(40, " "c)
-            Dim PW = txtPW.Text.ToUpper.PadRight(40, " "c)
-
             prcName = "[dbo].[SP_RS_COMPANY]"
 
             '해더 부분
@@ -198,9 +194,6 @@ Public Class frmLogin
 
         Try
             Cursor.Current = Cursors.WaitCursor
-
-            Dim USER_ID = txtUserId.Text.ToUpper.PadRight(40, " "c)
-            Dim PW = txtPW.Text.ToUpper.PadRight(40, " "c)
 
             prcName = "[dbo].[SP_RS_WAREHOUSE]"
 

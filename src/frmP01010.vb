@@ -312,7 +312,7 @@ Public Class frmP01010
 
         Dim pList, vList As New ArrayList
         Dim rtnDs As New GALSAVIA.PELVAVIO_WebService.clsResultStruct
-        Dim pCompany, pWarehouse, pLocation, pCartonNo, pOccurDt, Input_Data, HHNO As String
+        Dim pCompany, pWarehouse, pLocation, pCartonNo, pOccurDt, Input_Data As String
         Dim Query_Sp As String
         Dim treeStruct As New treeViewData
 
@@ -340,7 +340,7 @@ Public Class frmP01010
                 Exit Sub
             End If
 
-            pCompany = "" : pWarehouse = "" : pLocation = "" : pCartonNo = "" : pOccurDt = "" : Input_Data = "" : HHNO = ""
+            pCompany = "" : pWarehouse = "" : pLocation = "" : pCartonNo = "" : pOccurDt = "" : Input_Data = ""
 
             pCompany = G_COMPANY.ToUpper.PadRight(40, " ")
             pWarehouse = G_WAREHOUSE.ToUpper.PadRight(40, " ")

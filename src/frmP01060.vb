@@ -414,7 +414,6 @@ Public Class frmP01060
         Dim mudtData As treeViewData
         Dim dt As DataTable
         Dim row As Integer
-        Dim sKey As String
         Dim iTotalQty As Integer = 0
 
         Try

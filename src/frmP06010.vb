@@ -83,8 +83,6 @@ Public Class frmP06010
         cboPartNo.Focus()
     End Sub
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
-        Dim lsCartonbox As String
-
         If chkCarton.Checked = True Then
 
             If txtCarton.Text.Trim.Length = 0 Then
@@ -494,10 +492,8 @@ Public Class frmP06010
         Try
             Dim ldt As DataTable
             Dim liLoop As Integer, liLoop2 As Integer
-            Dim lsCompany As String, lsFACCODE As String, lsWrk_GRP As String
+            Dim lsCompany As String, lsFACCODE As String
             Dim lsLocation As String, lsActDate As String, lsArg As String
-            Dim lsAllocDivCD As String, lsAllocWorker As String, lsAllocSeq As String
-            Dim lsPartOption As String
             Dim lsText As String
             Dim lsPartNo As String
 

@@ -10,7 +10,6 @@ Module modFunction
         Dim ArrayName As New ArrayList
         Dim ArrayValue As New ArrayList
         Dim Result As New PELVAVIO_WebService.clsResultStruct
-        Dim cboTemp As New ComboBox
         Dim dtTemp As DataTable
 
         Try
@@ -72,7 +71,6 @@ Module modFunction
         Dim ArrayName As New ArrayList
         Dim ArrayValue As New ArrayList
         Dim Result As New PELVAVIO_WebService.clsResultStruct
-        Dim cboTemp As New ComboBox
         Dim dtTemp As DataTable
 
         Try

@@ -269,7 +269,7 @@ Public Class frmSearch
                 loNode = New TreeNode(lsKeyName)
                 loNode.Tag = loData
 
-                ' The default flag takes precedence over the carton colour.
+                ' The defect flag takes precedence over the carton colour.
                 If loData.Def_Yn = "Y" Then
                     loNode.ForeColor = Color.Red
                 ElseIf loData.BarGbn = "C" Then
